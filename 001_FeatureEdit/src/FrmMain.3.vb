@@ -404,7 +404,7 @@ Partial Public Class FrmMain
             dirInfo = New DirectoryInfo(settingsPath)
             ' A DirectoryInfo is created even for a path that does not exist.
             If dirInfo Is Nothing Then
-                settingsPath = Application.StartupPath
+                settingsPath = System.Windows.Forms.Application.StartupPath
             End If
             customizationFileName = settingsPath & "\" & My.Settings.sKFieldCustomization
             ' This collapses doubled separators, for example when InstallDir ends in a backslash:

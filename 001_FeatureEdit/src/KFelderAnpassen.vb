@@ -74,7 +74,7 @@ Public Class KFelderAnpassen
             ' check if the folder exists. If Not use the startupFolder
             di = New DirectoryInfo(mydocs)
             If Not di.Exists Then
-                mydocs = Application.StartupPath
+                mydocs = System.Windows.Forms.Application.StartupPath
             End If
 
             ' Write text to the file.
