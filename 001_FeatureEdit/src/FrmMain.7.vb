@@ -506,7 +506,7 @@ Partial Public Class FrmMain
                 ' The code is converted with CInt and used as an index into KFeldItems, so it must
                 ' be a whole number within the item count. If the conversion or lookup throws, the
                 ' axis stays in the list with only part of its data set.
-                curDimensionAxis.KField2005DisplayValue = mySupportedKFelder(0).KFeldItems(CInt(curDimensionAxis.KField2005Value)).KFeldDisplayValue
+                curDimensionAxis.KField2005DisplayValue = mySupportedKFelder("K2005").KFeldItems(CInt(curDimensionAxis.KField2005Value)).KFeldDisplayValue
 
                 'Get the KField2006 Setting
 
@@ -537,7 +537,7 @@ Partial Public Class FrmMain
                     End If
                 End If
 
-                curDimensionAxis.KField2006DisplayValue = mySupportedKFelder(0).KFeldItems(CInt(curDimensionAxis.KField2006Value)).KFeldDisplayValue
+                curDimensionAxis.KField2006DisplayValue = mySupportedKFelder("K2006").KFeldItems(CInt(curDimensionAxis.KField2006Value)).KFeldDisplayValue
 
                 'Get the KField2434 Setting
 
@@ -570,7 +570,7 @@ Partial Public Class FrmMain
                     End If
                 End If
 
-                curDimensionAxis.KField2434DisplayValue = mySupportedKFelder(0).KFeldItems(CInt(curDimensionAxis.KField2005Value)).KFeldDisplayValue
+                curDimensionAxis.KField2434DisplayValue = mySupportedKFelder("K2434").KFeldItems(CInt(curDimensionAxis.KField2434Value)).KFeldDisplayValue
 
             End With
 
