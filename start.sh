@@ -5,7 +5,7 @@ set -euo pipefail
 cd "$(dirname "$0")"
 program=$(realpath "${1:-stubs/PCDLRN/Example.prg}")
 dotnet build 001_FeatureEdit/src/App.vbproj -c Release -nologo -v q -clp:ErrorsOnly
-bash stubs/PCDLRN/build-host.sh "$PWD/bin"
+bash stubs/PCDLRN/build-host.sh "$PWD/bin" >/dev/null
 bin/PCDLRN "$program" &
 host=$!
 trap 'kill $host' EXIT

@@ -5,7 +5,7 @@ set -euo pipefail
 cd "$(dirname "$0")"
 if [ -z "${DISPLAY:-}" ]; then exec xvfb-run -a "$0" "$@"; fi
 dotnet build tests/FeatureEdit.Tests/FeatureEdit.Tests.vbproj -c Release -nologo -v q -clp:ErrorsOnly
-bash stubs/PCDLRN/build-host.sh "$PWD/bin"
+bash stubs/PCDLRN/build-host.sh "$PWD/bin" >/dev/null
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 export MONO_IOMAP=all PCDLRN_HOST="$PWD/bin/PCDLRN"
 cd tests/FeatureEdit.Tests/bin/Release/net48
