@@ -52,6 +52,9 @@ Public Class StartAndReadTests
         Assert.AreEqual("-0.0200", f.dgvDimensions.Rows(2).Cells("LowerTol").Value)
         Assert.AreEqual("CIR1", f.dgvDimensions.Rows(0).Cells("FeatureIDForMultiAxisDimensions").Value)
         Assert.AreEqual("DIST1", f.dgvDimensions.Rows(3).Cells("DimensionName").Value)
+        For Each dgv As DataGridView In {f.dgvContactFeatures, f.dgvLaserFeatures, f.dgvDimensions}
+            Assert.IsFalse(dgv.Rows.Cast(Of DataGridViewRow).Any(Function(r) CBool(r.Cells("WasModified").Value)), dgv.Name & ": a row just read is unchanged")
+        Next
     End Sub
 
     <Test>
