@@ -95,10 +95,19 @@ Public Class PartProgram
     Private ReadOnly _commands As Commands
     Private ReadOnly _cadModel As New CadModel
     Private ReadOnly _editWindow As New EditWindow
+    Private ReadOnly _fullName As String
 
     Friend Sub New(file As ProgramFile)
         _commands = New Commands(file)
+        _fullName = file.Path
     End Sub
+
+    ' The part program file's full path.
+    Public ReadOnly Property FullName As String
+        Get
+            Return _fullName
+        End Get
+    End Property
 
     Public ReadOnly Property Commands As Commands
         Get
