@@ -99,13 +99,13 @@ Partial Public Class FrmMain
             cmsToggleToLaserCells.Items.Add(smiUseToggleToLaserForAllFeaturesOfThisType)
             cmsToggleToLaserCells.Items.Add(smiUseToggleToLaserForAllMarkedFeatures)
 
+            ' Clearing first keeps the items from being added twice when the menus are initialized
+            ' again, and leaves the laser grid's type menu filled.
+            cmsToggleToContactCells.Items.Clear()
             cmsToggleToContactCells.Items.Add(smiUseToggleToContactForThisFeatures)
             cmsToggleToContactCells.Items.Add(smiUseToggleToContactForAllFeatures)
             cmsToggleToContactCells.Items.Add(smiUseToggleToContactForAllFeaturesOfThisType)
             cmsToggleToContactCells.Items.Add(smiUseToggleToContactForAllMarkedFeatures)
-
-            ' Wenn er bei der Neuinitialisierung alle Spalten einfügt wird der Type 1 und 2 mit 2 Einträgen aufgefüllt
-            cmsToggleToContactCells.Items.Clear()
 
             ' Setting a column's ContextMenuStrip gives every cell in that column the menu. Column
             ' names that are not listed here get no cell menu.
