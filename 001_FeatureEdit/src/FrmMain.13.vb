@@ -337,6 +337,30 @@ Partial Public Class FrmMain
         End Select
     End Function
 
+    ''' <summary>
+    ''' The laser type that stands for a contact type when a feature is toggled between the two
+    ''' kinds. The part program does not tell; these pairs are this program's assumption. Contact
+    ''' types not listed have no laser counterpart.
+    ''' </summary>
+    Private ReadOnly ContactAndLaserFeaturetypes As New Dictionary(Of OBTYPE, OBTYPE) From {
+        {OBTYPE.AUTO_VECTOR_POINT, OBTYPE.LASER_VECTOR_POINT}, {OBTYPE.AUTO_SURFACE_POINT, OBTYPE.LASER_SURFACE_POINT},
+        {OBTYPE.AUTO_EDGE_POINT, OBTYPE.LASER_EDGE_POINT}, {OBTYPE.AUTO_CIRCLE, OBTYPE.LASER_CIRCLE},
+        {OBTYPE.AUTO_ROUND_SLOT, OBTYPE.LASER_ROUND_SLOT}, {OBTYPE.AUTO_SQUARE_SLOT, OBTYPE.LASER_SQUARE_SLOT},
+        {OBTYPE.AUTO_NOTCH_SLOT, OBTYPE.LASER_NOTCH_SLOT}, {OBTYPE.AUTO_POLYGON, OBTYPE.LASER_POLYGON},
+        {OBTYPE.AUTO_CYLINDER, OBTYPE.LASER_CYLINDER}, {OBTYPE.AUTO_SPHERE, OBTYPE.LASER_SPHERE},
+        {OBTYPE.AUTO_PLANE, OBTYPE.LASER_PLANE}}
+
+    ''' <summary>
+    ''' The type of the other kind that stands for a feature type; the type itself when it has none.
+    ''' </summary>
+    Friend Function GetFeaturetypeOfTheOtherKind(ByVal iType As OBTYPE) As OBTYPE
+        For Each pair As KeyValuePair(Of OBTYPE, OBTYPE) In ContactAndLaserFeaturetypes
+            If pair.Key = iType Then Return pair.Value
+            If pair.Value = iType Then Return pair.Key
+        Next
+        Return iType
+    End Function
+
 #End Region
 
 #Region " Localization "
