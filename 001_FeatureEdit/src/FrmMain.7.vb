@@ -131,10 +131,6 @@ Partial Public Class FrmMain
                 ' The column holds the numeric type, and the tooltip shows its enum name.
                 dgvDimensions.Rows(dgvDimensions.Rows.Count() - 1).Cells("DimensionTypeID").ToolTipText = dimAxisItem.PCDCmd.Type.ToString()
 
-                ' Under Mono, adding the values raises CellValueChanged, which marks the row; a row
-                ' just read counts as unchanged.
-                dgvDimensions.Rows(dgvDimensions.Rows.Count - 1).Cells("WasModified").Value = False
-
             Next
 
             ' Columns are sized once after all rows exist rather than once per row.
