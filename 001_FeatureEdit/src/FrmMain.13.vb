@@ -116,6 +116,22 @@ Partial Public Class FrmMain
         Next
     End Sub
 
+    ''' <summary>
+    ''' Mono's DataGridView opens no cell or header menu on a right click; this opens the menu that
+    ''' the program attached to the clicked header cell or column.
+    ''' </summary>
+    Private Sub dgv_CellMouseClick(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles dgvContactFeatures.CellMouseClick, dgvLaserFeatures.CellMouseClick, dgvDimensions.CellMouseClick
+        Try
+            Dim curDGV As DataGridView = CType(sender, DataGridView)
+            If e.Button <> MouseButtons.Right Or e.ColumnIndex < 0 Then Exit Sub
+            Dim menu As ContextMenuStrip = curDGV.Columns(e.ColumnIndex).ContextMenuStrip
+            If e.RowIndex < 0 Then menu = curDGV.Columns(e.ColumnIndex).HeaderCell.ContextMenuStrip
+            If menu IsNot Nothing Then menu.Show(curDGV, curDGV.PointToClient(Cursor.Position))
+        Catch ex As Exception
+            GenericExeptionMessage(ex, "dgv_CellMouseClick")
+        End Try
+    End Sub
+
     Private Sub SetTheVisibilityOfTheColumnsOnTheContactDataGridView()
         With myAutoFeatureColumns
             SetTheVisibilityOfTheFeatureColumns(dgvContactFeatures, .HasOneValid_F_INDENT_Contact, .HasOneValid_F_DEPTH_Contact, .HasOneValid_F_SPACER_Contact, sLaserOnlyColumns)
