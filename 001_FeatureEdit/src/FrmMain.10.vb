@@ -37,18 +37,18 @@ Partial Public Class FrmMain
                         Dim iAxisIndexInTheDimension As Integer
                         Dim SelectedAxisInTheDimension As oDimensionAxis = myDimensionAxis.Item(iTemDimensionNumber - 1)
                         iAxisIndexInTheDimension = SelectedAxisInTheDimension.IndexInDimension
-                        sKField2005ValuesIndexes(iAxisIndexInTheDimension) = mySupportedKFelder.Item("K2005").FindKFeldValueIndexByDisplayname(row.Cells("KField2005").FormattedValue.ToString)
-                        sKField2006ValuesIndexes(iAxisIndexInTheDimension) = mySupportedKFelder.Item("K2006").FindKFeldValueIndexByDisplayname(row.Cells("KField2006").FormattedValue.ToString)
-                        sKField2434ValuesIndexes(iAxisIndexInTheDimension) = mySupportedKFelder.Item("K2434").FindKFeldValueIndexByDisplayname(row.Cells("KField2434").FormattedValue.ToString)
+                        sKField2005ValuesIndexes(iAxisIndexInTheDimension) = mySupportedKFelder.Items("K2005").FindKFeldValueIndexByDisplayname(row.Cells("KField2005").FormattedValue.ToString)
+                        sKField2006ValuesIndexes(iAxisIndexInTheDimension) = mySupportedKFelder.Items("K2006").FindKFeldValueIndexByDisplayname(row.Cells("KField2006").FormattedValue.ToString)
+                        sKField2434ValuesIndexes(iAxisIndexInTheDimension) = mySupportedKFelder.Items("K2434").FindKFeldValueIndexByDisplayname(row.Cells("KField2434").FormattedValue.ToString)
                         ' The modified flag is cleared on every row of the dimension, not only the
                         ' row passed in.
                         row.Cells("WasKFieldModified").Value = False
                     End If
                 Next
             Else
-                sKField2005ValuesIndexes(0) = mySupportedKFelder.Item("K2005").FindKFeldValueIndexByDisplayname(dgvDimensions.Rows(iRowIndex).Cells("KField2005").FormattedValue.ToString)
-                sKField2006ValuesIndexes(0) = mySupportedKFelder.Item("K2006").FindKFeldValueIndexByDisplayname(dgvDimensions.Rows(iRowIndex).Cells("KField2006").FormattedValue.ToString)
-                sKField2434ValuesIndexes(0) = mySupportedKFelder.Item("K2434").FindKFeldValueIndexByDisplayname(dgvDimensions.Rows(iRowIndex).Cells("KField2434").FormattedValue.ToString)
+                sKField2005ValuesIndexes(0) = mySupportedKFelder.Items("K2005").FindKFeldValueIndexByDisplayname(dgvDimensions.Rows(iRowIndex).Cells("KField2005").FormattedValue.ToString)
+                sKField2006ValuesIndexes(0) = mySupportedKFelder.Items("K2006").FindKFeldValueIndexByDisplayname(dgvDimensions.Rows(iRowIndex).Cells("KField2006").FormattedValue.ToString)
+                sKField2434ValuesIndexes(0) = mySupportedKFelder.Items("K2434").FindKFeldValueIndexByDisplayname(dgvDimensions.Rows(iRowIndex).Cells("KField2434").FormattedValue.ToString)
                 dgvDimensions.Rows(iRowIndex).Cells("WasKFieldModified").Value = False
             End If
 
@@ -90,15 +90,13 @@ Partial Public Class FrmMain
                     ' Every axis sharing this dimension name records the new command's UID and the
                     ' flag. A later call for any of those axes then updates this command instead
                     ' of inserting a second one.
-                    If SelectedDimension.TotalNumberOfAxisInTheDimensionCmd > 1 Then
-                        For Each item As oDimensionAxis In myDimensionAxis
-                            If item.Name = SelectedDimension.Name Then
-                                item.K2005Uid.Hi = UIDHi
-                                item.K2005Uid.Lo = UIDLo
-                                item.IsKField2005TraceCommandInThePPBeforeTheDimension = True
-                            End If
-                        Next
-                    End If
+                    For Each item As oDimensionAxis In myDimensionAxis
+                        If item.Name = SelectedDimension.Name Then
+                            item.K2005Uid.Hi = UIDHi
+                            item.K2005Uid.Lo = UIDLo
+                            item.IsKField2005TraceCommandInThePPBeforeTheDimension = True
+                        End If
+                    Next
                 Else
                     ' The command is found through the UID stored when it was inserted, and only
                     ' the value text is rewritten.
@@ -134,15 +132,13 @@ Partial Public Class FrmMain
                     Dim UIDLo As Integer = Nothing
                     cmd.GetUniqueID(UIDHi, UIDLo)
 
-                    If SelectedDimension.TotalNumberOfAxisInTheDimensionCmd > 1 Then
-                        For Each item As oDimensionAxis In myDimensionAxis
-                            If item.Name = SelectedDimension.Name Then
-                                item.K2006Uid.Hi = UIDHi
-                                item.K2006Uid.Lo = UIDLo
-                                item.IsKField2006TraceCommandInThePPBeforeTheDimension = True
-                            End If
-                        Next
-                    End If
+                    For Each item As oDimensionAxis In myDimensionAxis
+                        If item.Name = SelectedDimension.Name Then
+                            item.K2006Uid.Hi = UIDHi
+                            item.K2006Uid.Lo = UIDLo
+                            item.IsKField2006TraceCommandInThePPBeforeTheDimension = True
+                        End If
+                    Next
                 Else
                     cmd = cmds.FindByUniqueID(SelectedDimension.K2006Uid.Hi, SelectedDimension.K2006Uid.Lo)
                     ' Update the value of the KField2006 based on definitions in PCD.
@@ -176,15 +172,13 @@ Partial Public Class FrmMain
                     Dim UIDLo As Integer = Nothing
                     cmd.GetUniqueID(UIDHi, UIDLo)
 
-                    If SelectedDimension.TotalNumberOfAxisInTheDimensionCmd > 1 Then
-                        For Each item As oDimensionAxis In myDimensionAxis
-                            If item.Name = SelectedDimension.Name Then
-                                item.K2434Uid.Hi = UIDHi
-                                item.K2434Uid.Lo = UIDLo
-                                item.IsKField2434TraceCommandInThePPBeforeTheDimension = True
-                            End If
-                        Next
-                    End If
+                    For Each item As oDimensionAxis In myDimensionAxis
+                        If item.Name = SelectedDimension.Name Then
+                            item.K2434Uid.Hi = UIDHi
+                            item.K2434Uid.Lo = UIDLo
+                            item.IsKField2434TraceCommandInThePPBeforeTheDimension = True
+                        End If
+                    Next
                 Else
                     cmd = cmds.FindByUniqueID(SelectedDimension.K2434Uid.Hi, SelectedDimension.K2434Uid.Lo)
                     ' Update the value of the KField2434 based on definitions in PCD.

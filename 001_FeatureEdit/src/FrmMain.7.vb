@@ -80,6 +80,9 @@ Partial Public Class FrmMain
                 ' The arguments must follow the grid's column order. Nominal and tolerances are
                 ' formatted with four decimals.
                 dgvDimensions.Rows.Add(bitmapImage, CInt(dimAxisItem.PCDCmd.Type), dimAxisItem.Name, dimAxisItem.NumberInPP, bDimMeasurementOnOff, dimAxisItem.PCDDimensionCmd.AxisLetter, dimAxisItem.PCDDimensionCmd.NOMINAL.ToString("f4"), dimAxisItem.PCDDimensionCmd.Plus.ToString("f4"), cMasterMinus.ToString("f4"), cK2005, cK2006, cK2434, bDimMeasurementOnOff, sFeatureID)
+                ' Where the grid raises CellValueChanged for the values of Rows.Add, the cells after
+                ' WasModified mark the row modified again; a freshly read row counts as unchanged.
+                dgvDimensions.Rows(dgvDimensions.RowCount - 1).Cells("WasModified").Value = False
 
                 'Combobox in the DGV for the KField2005, KField2006, KField2434 anlegen
                 Dim KField2005ComboBox As DataGridViewComboBoxCell = CType(dgvDimensions.Rows(dgvDimensions.RowCount - 1).Cells("KField2005"), DataGridViewComboBoxCell)
