@@ -6,7 +6,7 @@ Partial Public Class FrmMain
 
     Private Sub smiApplyChangesToThisSingleFeature_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles smiApplyChangesToThisSingleFeature.Click
         Try
-            Dim curDGV As DataGridView = GetTheDataGridViewTheMenuWasOpenedOn(sender)
+            Dim curDGV As DataGridView = TheDataGridViewOnTheSelectedTab()
             If IsTheAFDialogOpen() Then Exit Sub
             ' mouseLocation is the cell the mouse entered last, the one the menu was opened on.
             WriteASingleFeatureToThePP(curDGV, mouseLocation.RowIndex)
@@ -17,7 +17,7 @@ Partial Public Class FrmMain
 
     Private Sub smiApplyChangesToAllFeatures_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles smiApplyChangesToAllFeatures.Click
         Try
-            Dim curDGV As DataGridView = GetTheDataGridViewTheMenuWasOpenedOn(sender)
+            Dim curDGV As DataGridView = TheDataGridViewOnTheSelectedTab()
             If IsTheAFDialogOpen() Then Exit Sub
             ' The writer itself passes over the rows that are not marked modified.
             For Each row As DataGridViewRow In curDGV.Rows
@@ -30,7 +30,7 @@ Partial Public Class FrmMain
 
     Private Sub smiApplyChangesToAllMarkedFeatures_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles smiApplyChangesToAllMarkedFeatures.Click
         Try
-            Dim curDGV As DataGridView = GetTheDataGridViewTheMenuWasOpenedOn(sender)
+            Dim curDGV As DataGridView = TheDataGridViewOnTheSelectedTab()
             If IsTheAFDialogOpen() Then Exit Sub
             For Each row As DataGridViewRow In curDGV.SelectedRows
                 WriteASingleFeatureToThePP(curDGV, row.Index)
@@ -39,14 +39,6 @@ Partial Public Class FrmMain
             GenericExeptionMessage(ex, "smiApplyChangesToAllMarkedFeatures_Click")
         End Try
     End Sub
-
-    ''' <summary>
-    ''' Both feature grids share the menus; the menu holding the item knows the grid it was opened
-    ''' on.
-    ''' </summary>
-    Private Function GetTheDataGridViewTheMenuWasOpenedOn(ByVal sender As Object) As DataGridView
-        Return CType(CType(CType(sender, ToolStripMenuItem).Owner, ContextMenuStrip).SourceControl, DataGridView)
-    End Function
 
     ''' <summary>
     ''' A feature shown in the open feature dialog cannot be written: True when the user answers

@@ -6,31 +6,10 @@ Imports FeatureEdit
 ''' </summary>
 <TestFixture>
 Public Class StartAndReadTests
-
-    Private host As TestHost
-    Private boxes As MessageBoxWatcher
-    Private form As FrmMain
-
-    Private Function Start(ByVal sProgram As String) As FrmMain
-        Global.My.MySettings.Default.Reset()
-        host = New TestHost(sProgram)
-        boxes = New MessageBoxWatcher
-        form = Global.My.MyProject.Forms.FrmMain
-        form.Show()
-        Application.DoEvents()
-        Return form
-    End Function
-
-    <TearDown>
-    Public Sub StopHost()
-        form?.Dispose()
-        boxes?.Dispose()
-        host?.Dispose()
-    End Sub
+    Inherits ProgramTest
 
     Private Shared Function Cell(ByVal dgv As DataGridView, ByVal sName As String, ByVal sColumn As String) As Object
-        Dim nameColumn As String = If(dgv.Name = "dgvDimensions", "DimensionName", "FeatureName")
-        Return dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(nameColumn).Value) = sName).Cells(sColumn).Value
+        Return Row(dgv, sName).Cells(sColumn).Value
     End Function
 
     <Test>
@@ -183,8 +162,7 @@ Public Class StartAndReadTests
     Public Sub ARightClickOpensTheMenuOfTheCellOrHeader()
         Dim f As FrmMain = Start(TestHost.Example())
         Dim column As Integer = f.dgvDimensions.Columns("DimensionName").Index
-        f.FeatureTypeTab.SelectedTab = f.FeatureTypeTab.TabPages("Dimensions")
-        CallPrivate(f, "dgv_CellMouseClick", f.dgvDimensions, New DataGridViewCellMouseEventArgs(column, 0, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)))
+        RightClick(f.dgvDimensions, "DimensionName", 0)
         Assert.IsTrue(f.cmsDimensonNameCells.Visible)
         f.cmsDimensonNameCells.Close()
         CallPrivate(f, "dgv_CellMouseClick", f.dgvDimensions, New DataGridViewCellMouseEventArgs(column, -1, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)))

@@ -93,3 +93,47 @@ Public Module Reach
         Return CType(Activator.CreateInstance(GetType(T), BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, args, Nothing), T)
     End Function
 End Module
+
+''' <summary>
+''' Starts the program's main form, the default instance that My.Application shows, on a part
+''' program of a stand-in host, and ends both after each test.
+''' </summary>
+Public MustInherit Class ProgramTest
+
+    Protected host As TestHost
+    Protected boxes As MessageBoxWatcher
+    Protected form As FeatureEdit.FrmMain
+
+    Protected Function Start(ByVal sProgram As String, Optional ByVal sLanguage As String = "en") As FeatureEdit.FrmMain
+        Global.My.MySettings.Default.Reset()
+        Global.My.MySettings.Default.sSelectedLanguage = sLanguage
+        host = New TestHost(sProgram)
+        boxes = New MessageBoxWatcher
+        form = Global.My.MyProject.Forms.FrmMain
+        form.Show()
+        Application.DoEvents()
+        Return form
+    End Function
+
+    <TearDown>
+    Public Sub StopProgram()
+        form?.Dispose()
+        boxes?.Dispose()
+        host?.Dispose()
+    End Sub
+
+    Protected Shared Function Row(ByVal dgv As DataGridView, ByVal sName As String) As DataGridViewRow
+        Dim nameColumn As String = If(dgv.Name = "dgvDimensions", "DimensionName", "FeatureName")
+        Return dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(nameColumn).Value) = sName)
+    End Function
+
+    ''' <summary>What a right-click into a cell of a grid on its tab does: the mouse enters the
+    ''' cell and the menu of its column opens. Returns that menu.</summary>
+    Protected Function RightClick(ByVal dgv As DataGridView, ByVal sColumn As String, ByVal iRow As Integer) As ContextMenuStrip
+        Dim iColumn As Integer = dgv.Columns(sColumn).Index
+        form.FeatureTypeTab.SelectedTab = CType(dgv.Parent, TabPage)
+        CallPrivate(form, "dgvPPFeatures_CellMouseEnter", dgv, New DataGridViewCellEventArgs(iColumn, iRow))
+        CallPrivate(form, "dgv_CellMouseClick", dgv, New DataGridViewCellMouseEventArgs(iColumn, iRow, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)))
+        Return dgv.Columns(sColumn).ContextMenuStrip
+    End Function
+End Class

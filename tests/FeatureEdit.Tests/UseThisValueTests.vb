@@ -1,4 +1,3 @@
-Imports System.Drawing
 Imports FeatureEdit
 
 ''' <summary>
@@ -7,32 +6,12 @@ Imports FeatureEdit
 ''' </summary>
 <TestFixture>
 Public Class UseThisValueTests
-
-    Private host As TestHost
-    Private boxes As MessageBoxWatcher
-    Private form As FrmMain
+    Inherits ProgramTest
 
     <SetUp>
-    Public Sub Start()
-        Global.My.MySettings.Default.Reset()
-        host = New TestHost(TestHost.Example())
-        boxes = New MessageBoxWatcher
-        form = New FrmMain
-        form.Show()
-        Application.DoEvents()
+    Public Sub StartOnTheExample()
+        Start(TestHost.Example())
     End Sub
-
-    <TearDown>
-    Public Sub StopHost()
-        form?.Dispose()
-        boxes?.Dispose()
-        host?.Dispose()
-    End Sub
-
-    Private Shared Function Row(ByVal dgv As DataGridView, ByVal sName As String) As DataGridViewRow
-        Dim nameColumn As String = If(dgv.Name = "dgvDimensions", "DimensionName", "FeatureName")
-        Return dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(nameColumn).Value) = sName)
-    End Function
 
     Private Shared Function Column(ByVal dgv As DataGridView, ByVal sColumn As String) As Object()
         Return dgv.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(sColumn).Value).ToArray()
@@ -40,11 +19,8 @@ Public Class UseThisValueTests
 
     ''' <summary>The mouse enters the cell, its column's menu opens there and the item is clicked.</summary>
     Private Sub Click(ByVal dgv As DataGridView, ByVal iRow As Integer, ByVal sColumn As String, ByVal item As ToolStripMenuItem)
-        form.FeatureTypeTab.SelectedTab = CType(dgv.Parent, TabPage)
-        Reach.CallPrivate(form, "dgvPPFeatures_CellMouseEnter", dgv, New DataGridViewCellEventArgs(dgv.Columns(sColumn).Index, iRow))
-        Dim menu As ContextMenuStrip = dgv.Columns(sColumn).ContextMenuStrip
+        Dim menu As ContextMenuStrip = RightClick(dgv, sColumn, iRow)
         CollectionAssert.Contains(menu.Items, item)
-        menu.Show(dgv, Point.Empty)
         item.PerformClick()
         menu.Close()
         Application.DoEvents()

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports FeatureEdit
 
 ''' <summary>
@@ -7,38 +6,11 @@ Imports FeatureEdit
 ''' </summary>
 <TestFixture>
 Public Class WriteTests
+    Inherits ProgramTest
 
-    Private host As TestHost
-    Private boxes As MessageBoxWatcher
-    Private form As FrmMain
-
-    Private Function Start(Optional ByVal sLanguage As String = "en") As FrmMain
-        Global.My.MySettings.Default.Reset()
-        Global.My.MySettings.Default.sSelectedLanguage = sLanguage
-        host = New TestHost(TestHost.Example())
-        boxes = New MessageBoxWatcher
-        form = New FrmMain
-        form.Show()
-        Application.DoEvents()
-        Return form
+    Private Overloads Function Start(Optional ByVal sLanguage As String = "en") As FrmMain
+        Return Start(TestHost.Example(), sLanguage)
     End Function
-
-    <TearDown>
-    Public Sub StopHost()
-        form?.Dispose()
-        boxes?.Dispose()
-        host?.Dispose()
-    End Sub
-
-    ''' <summary>
-    ''' What the grid does on a right-click into a cell: the mouse enters the cell, and the menu of
-    ''' the cell's column opens with the grid as its source. Mono's grid opens no column menu, so the
-    ''' source is set through Mono's internal SetSourceControl.
-    ''' </summary>
-    Private Sub RightClick(ByVal g As DataGridView, ByVal sColumn As String, ByVal iRow As Integer)
-        Reach.CallPrivate(g, "OnCellMouseEnter", New DataGridViewCellEventArgs(g.Columns(sColumn).Index, iRow))
-        GetType(ContextMenuStrip).GetMethod("SetSourceControl", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g.Columns(sColumn).ContextMenuStrip, {g})
-    End Sub
 
     ''' <summary>
     ''' Clicks the menu item and gives the answer to the question whether the feature dialog is open.
