@@ -215,7 +215,7 @@ Public Class AnsichtAnpassen
             Dim sAppFolder As String = CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\SOFTWARE\SOLLETIX\Utilities\AutoFeatureEdit\Install", "SettingsDir", Nothing))
             Dim sMySettingsPath As String = sCompanyName & "\" & sAppFolder
             Dim dir As New DirectoryInfo(sMySettingsPath)
-            If dir Is Nothing Then
+            If sAppFolder Is Nothing OrElse Not dir.Exists Then
                 sMySettingsPath = System.Windows.Forms.Application.StartupPath
             End If
 

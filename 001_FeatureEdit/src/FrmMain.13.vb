@@ -66,7 +66,7 @@ Partial Public Class FrmMain
 
     ''' <summary>
     ''' The 14 columns in the order in which FillTheDimensionsDataGridViewWithPCDDimensions adds
-    ''' the values of a row.
+    ''' the values of a row; a saved view then sets their display order and visibility.
     ''' </summary>
     Private Sub InitializeTheDimensionsDataGridView()
         Try
@@ -80,6 +80,15 @@ Partial Public Class FrmMain
             AddColumns(dgvDimensions, GetType(DataGridViewCheckBoxColumn), True, "WasKFieldModified")
             AddColumns(dgvDimensions, GetType(DataGridViewTextBoxColumn), True, "FeatureIDForMultiAxisDimensions")
             dgvDimensions.Columns("FeatureIDForMultiAxisDimensions").Visible = False
+            ' The view saved by AnsichtAnpassen lists the columns in ascending display order, so
+            ' each column set keeps the slots set before it.
+            Dim dgvSettingsFile As New IO.FileInfo((settingsPath & "\" & My.Settings.sDGVDimensionSettings).Replace("\\", "\"))
+            If dgvSettingsFile.Exists Then
+                For Each savedColumn As oOneColumn In oDGVSettings.XmlDeserialize(dgvSettingsFile.FullName)
+                    dgvDimensions.Columns(savedColumn.Name).DisplayIndex = savedColumn.DisplayIndex
+                    dgvDimensions.Columns(savedColumn.Name).Visible = savedColumn.Visible
+                Next
+            End If
             SetTheColumnToolTips(dgvDimensions)
         Catch ex As Exception
             GenericExeptionMessage(ex, "InitializeTheDimensionsDataGridView")

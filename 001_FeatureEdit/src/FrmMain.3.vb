@@ -21,6 +21,8 @@ Partial Public Class FrmMain
     Friend myDimensionAxis As New oDimensions
     Friend MySplash As New SplashScreen
     Friend MyPPDimensions As New oAllPPDimensions
+    ' The settings folder, found at start; the saved dimension grid view is read from it too.
+    Private settingsPath As String
 
     ' Für das Handling der AutoFeatures verwendete mDT und  DataView. Wird in FillTheContactFeaturesDataGridViewWithPCDFeatures() benötigt.
     Friend mDT As New DataTable
@@ -395,15 +397,16 @@ Partial Public Class FrmMain
             mySupportedKFelder = SupportedKFields.GetSupportedKFields()
             Dim dirInfo As DirectoryInfo
             Dim customizationFile As FileInfo
-            Dim settingsPath, customizationFileName As String
-            Dim installDir As String = CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\SOFTWARE\WAI\Utilities\AutoFeatureEdit\Install", "InstallDir", Nothing))
-            Dim settingsDir As String = CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\SOFTWARE\WAI\Utilities\AutoFeatureEdit\Install", "SettingsDir", Nothing))
+            Dim customizationFileName As String
+            Dim installDir As String = CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\SOFTWARE\SOLLETIX\Utilities\AutoFeatureEdit\Install", "InstallDir", Nothing))
+            Dim settingsDir As String = CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\SOFTWARE\SOLLETIX\Utilities\AutoFeatureEdit\Install", "SettingsDir", Nothing))
             ' A missing registry value comes back as Nothing, which concatenates as an empty
-            ' string. With both values missing the path is just "\".
+            ' string. With both values missing the path is just "\", the root, which exists; so
+            ' without a settings folder value the startup folder is used, as where KFelderAnpassen
+            ' and AnsichtAnpassen write.
             settingsPath = installDir & "\" & settingsDir
             dirInfo = New DirectoryInfo(settingsPath)
-            ' A DirectoryInfo is created even for a path that does not exist.
-            If dirInfo Is Nothing Then
+            If settingsDir Is Nothing OrElse Not dirInfo.Exists Then
                 settingsPath = System.Windows.Forms.Application.StartupPath
             End If
             customizationFileName = settingsPath & "\" & My.Settings.sKFieldCustomization

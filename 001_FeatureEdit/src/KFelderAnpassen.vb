@@ -71,9 +71,10 @@ Public Class KFelderAnpassen
 
             Dim mydocs As String = completeSettingsFolderName
 
-            ' check if the folder exists. If Not use the startupFolder
+            ' check if the folder exists. If Not use the startupFolder; without a settings folder
+            ' value the path is the root, which exists
             di = New DirectoryInfo(mydocs)
-            If Not di.Exists Then
+            If settingsFolder Is Nothing OrElse Not di.Exists Then
                 mydocs = System.Windows.Forms.Application.StartupPath
             End If
 

@@ -38,9 +38,10 @@ Public Class SupportedKFields
 
     ''' <summary>
     ''' Returns the first entry whose KFeldname equals sName, or Nothing when none matches. The
-    ''' integer Item of the base list still gives positional access.
+    ''' integer Item of the base list still gives positional access; XmlSerializer needs it as a
+    ''' default member.
     ''' </summary>
-    Default Public ReadOnly Property Items(ByVal sName As String) As OneSupportedKField
+    Default Public Overloads ReadOnly Property Item(ByVal sName As String) As OneSupportedKField
         Get
 
             Dim retVal As OneSupportedKField = Nothing
