@@ -402,8 +402,8 @@ Partial Public Class FrmMain
             Dim settingsDir As String = CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\SOFTWARE\SOLLETIX\Utilities\AutoFeatureEdit\Install", "SettingsDir", Nothing))
             ' A missing registry value comes back as Nothing, which concatenates as an empty
             ' string. With both values missing the path is just "\", the root, which exists; so
-            ' without a settings folder value the startup folder is used, as where KFelderAnpassen
-            ' and AnsichtAnpassen write.
+            ' without a settings folder value the startup folder is used, the one KFelderAnpassen
+            ' and AnsichtAnpassen write to.
             settingsPath = installDir & "\" & settingsDir
             dirInfo = New DirectoryInfo(settingsPath)
             If settingsDir Is Nothing OrElse Not dirInfo.Exists Then
