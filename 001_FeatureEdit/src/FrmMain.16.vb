@@ -74,6 +74,8 @@ Partial Public Class FrmMain
             Dim hitHead As DataGridViewHeaderCell = dgvLaserFeatures.Columns(mouseLocation.ColumnIndex).HeaderCell
             Dim f As New frmColorSelectDialog(hitHead)
             f.ShowDialog(Me)
+            ' Mono's grid does not repaint a header whose style changed, so it is redrawn here.
+            dgvLaserFeatures.Refresh()
         Catch ex As Exception
             GenericExeptionMessage(ex, "smiUseThis_ColorForColumn_Click")
         End Try
