@@ -12,7 +12,7 @@ Public Class CustomizeTests
     Private host As TestHost
     Private boxes As MessageBoxWatcher
     Private form As FrmMain
-    Private ReadOnly savedFiles() As String = {Path.Combine(Application.StartupPath, "DGVDimensionSettings.xml"), Path.Combine(Application.StartupPath, "KFieldCustomization.xml"), Path.Combine(Path.GetTempPath(), "kfields-issue5.xml")}
+    Private ReadOnly savedFiles() As String = {Path.Combine(Application.StartupPath, "DGVDimensionSettings.xml"), Path.Combine(Application.StartupPath, "KFieldCustomization.xml"), Path.Combine(Path.GetTempPath(), "KFieldCustomizationCopy.xml")}
 
     <SetUp>
     Public Sub StartHost()
