@@ -37,18 +37,18 @@ Partial Public Class FrmMain
                         Dim iAxisIndexInTheDimension As Integer
                         Dim SelectedAxisInTheDimension As oDimensionAxis = myDimensionAxis.Item(iTemDimensionNumber - 1)
                         iAxisIndexInTheDimension = SelectedAxisInTheDimension.IndexInDimension
-                        sKField2005ValuesIndexes(iAxisIndexInTheDimension) = mySupportedKFelder.Items("K2005").FindKFeldValueIndexByDisplayname(row.Cells("KField2005").FormattedValue.ToString)
-                        sKField2006ValuesIndexes(iAxisIndexInTheDimension) = mySupportedKFelder.Items("K2006").FindKFeldValueIndexByDisplayname(row.Cells("KField2006").FormattedValue.ToString)
-                        sKField2434ValuesIndexes(iAxisIndexInTheDimension) = mySupportedKFelder.Items("K2434").FindKFeldValueIndexByDisplayname(row.Cells("KField2434").FormattedValue.ToString)
+                        sKField2005ValuesIndexes(iAxisIndexInTheDimension) = mySupportedKFelder.Item("K2005").FindKFeldValueIndexByDisplayname(row.Cells("KField2005").FormattedValue.ToString)
+                        sKField2006ValuesIndexes(iAxisIndexInTheDimension) = mySupportedKFelder.Item("K2006").FindKFeldValueIndexByDisplayname(row.Cells("KField2006").FormattedValue.ToString)
+                        sKField2434ValuesIndexes(iAxisIndexInTheDimension) = mySupportedKFelder.Item("K2434").FindKFeldValueIndexByDisplayname(row.Cells("KField2434").FormattedValue.ToString)
                         ' The modified flag is cleared on every row of the dimension, not only the
                         ' row passed in.
                         row.Cells("WasKFieldModified").Value = False
                     End If
                 Next
             Else
-                sKField2005ValuesIndexes(0) = mySupportedKFelder.Items("K2005").FindKFeldValueIndexByDisplayname(dgvDimensions.Rows(iRowIndex).Cells("KField2005").FormattedValue.ToString)
-                sKField2006ValuesIndexes(0) = mySupportedKFelder.Items("K2006").FindKFeldValueIndexByDisplayname(dgvDimensions.Rows(iRowIndex).Cells("KField2006").FormattedValue.ToString)
-                sKField2434ValuesIndexes(0) = mySupportedKFelder.Items("K2434").FindKFeldValueIndexByDisplayname(dgvDimensions.Rows(iRowIndex).Cells("KField2434").FormattedValue.ToString)
+                sKField2005ValuesIndexes(0) = mySupportedKFelder.Item("K2005").FindKFeldValueIndexByDisplayname(dgvDimensions.Rows(iRowIndex).Cells("KField2005").FormattedValue.ToString)
+                sKField2006ValuesIndexes(0) = mySupportedKFelder.Item("K2006").FindKFeldValueIndexByDisplayname(dgvDimensions.Rows(iRowIndex).Cells("KField2006").FormattedValue.ToString)
+                sKField2434ValuesIndexes(0) = mySupportedKFelder.Item("K2434").FindKFeldValueIndexByDisplayname(dgvDimensions.Rows(iRowIndex).Cells("KField2434").FormattedValue.ToString)
                 dgvDimensions.Rows(iRowIndex).Cells("WasKFieldModified").Value = False
             End If
 

@@ -80,6 +80,10 @@ Partial Public Class FrmMain
             AddColumns(dgvDimensions, GetType(DataGridViewCheckBoxColumn), True, "WasKFieldModified")
             AddColumns(dgvDimensions, GetType(DataGridViewTextBoxColumn), True, "FeatureIDForMultiAxisDimensions")
             dgvDimensions.Columns("FeatureIDForMultiAxisDimensions").Visible = False
+            ' Row i of the grid is item i of myDimensionAxis, so the rows must keep their order.
+            For Each column As DataGridViewColumn In dgvDimensions.Columns
+                column.SortMode = DataGridViewColumnSortMode.NotSortable
+            Next
             ' The view saved by AnsichtAnpassen lists the columns in ascending display order, so
             ' each column set keeps the slots set before it.
             Dim dgvSettingsFile As New IO.FileInfo((settingsPath & "\" & My.Settings.sDGVDimensionSettings).Replace("\\", "\"))
@@ -187,16 +191,17 @@ Partial Public Class FrmMain
     End Sub
 
     ''' <summary>
-    ''' A K-field column shows only when the part program has a default for that K-field, and the
-    ''' modified flag only when it has any default, as AnsichtAnpassen applies it.
+    ''' A K-field column is hidden when the part program has no default for that K-field, and the
+    ''' modified flag when it has none at all, as AnsichtAnpassen applies it; the other columns keep
+    ''' the visibility of the view.
     ''' </summary>
     Private Sub SetTheVisibilityOfTheKFieldColumnsOnTheDimensionDataGridView()
         Try
             With myKFields
-                dgvDimensions.Columns("KField2005").Visible = .sDefaultKField2005 IsNot Nothing
-                dgvDimensions.Columns("KField2006").Visible = .sDefaultKField2006 IsNot Nothing
-                dgvDimensions.Columns("KField2434").Visible = .sDefaultKField2434 IsNot Nothing
-                dgvDimensions.Columns("WasKFieldModified").Visible = .sDefaultKField2005 IsNot Nothing Or .sDefaultKField2006 IsNot Nothing Or .sDefaultKField2434 IsNot Nothing
+                If .sDefaultKField2005 Is Nothing Then dgvDimensions.Columns("KField2005").Visible = False
+                If .sDefaultKField2006 Is Nothing Then dgvDimensions.Columns("KField2006").Visible = False
+                If .sDefaultKField2434 Is Nothing Then dgvDimensions.Columns("KField2434").Visible = False
+                If .sDefaultKField2005 Is Nothing And .sDefaultKField2006 Is Nothing And .sDefaultKField2434 Is Nothing Then dgvDimensions.Columns("WasKFieldModified").Visible = False
             End With
         Catch ex As Exception
             GenericExeptionMessage(ex, "SetTheVisibilityOfTheKFieldColumnsOnTheDimensionDataGridView")

@@ -8,41 +8,21 @@ Imports FeatureEdit
 ''' </summary>
 <TestFixture>
 Public Class CustomizeTests
+    Inherits ProgramTest
 
-    Private host As TestHost
-    Private boxes As MessageBoxWatcher
-    Private form As FrmMain
     Private ReadOnly savedFiles() As String = {Path.Combine(Application.StartupPath, "DGVDimensionSettings.xml"), Path.Combine(Application.StartupPath, "KFieldCustomization.xml"), Path.Combine(Path.GetTempPath(), "KFieldCustomizationCopy.xml")}
 
     <SetUp>
-    Public Sub StartHost()
-        Global.My.MySettings.Default.Reset()
+    Public Sub StartOnTheExample()
         For Each f As String In savedFiles : File.Delete(f) : Next
-        host = New TestHost(TestHost.Example())
-        boxes = New MessageBoxWatcher
+        Start(TestHost.Example())
     End Sub
 
     <TearDown>
-    Public Sub StopHost()
+    Public Sub CloseTheDialogs()
         For Each open As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o IsNot form).ToList() : open.Dispose() : Next
-        form?.Dispose()
-        boxes?.Dispose()
-        host?.Dispose()
         For Each f As String In savedFiles : File.Delete(f) : Next
     End Sub
-
-    ''' <summary>
-    ''' Starts FeatureEdit (again) on the host: the default FrmMain, which My.Application makes the
-    ''' main form and the dialogs work on.
-    ''' </summary>
-    Private Function Start() As FrmMain
-        form?.Dispose()
-        Dim forms As Object = GetType(FrmMain).Assembly.GetType("My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
-        form = CType(forms.GetType().GetProperty("FrmMain").GetValue(forms), FrmMain)
-        form.Show()
-        Application.DoEvents()
-        Return form
-    End Function
 
     Private Shared Function OpenDialog(Of T As Form)() As T
         Application.DoEvents()
@@ -97,7 +77,7 @@ Public Class CustomizeTests
 
     <Test>
     Public Sub SearchForSelectsTheMatchingRowsOfTheClickedColumn()
-        Dim f As FrmMain = Start()
+        Dim f As FrmMain = form
         f.FeatureTypeTab.SelectedTab = f.FeatureTypeTab.TabPages("Dimensions")
         Reach.CallPrivate(f, "dgvPPFeatures_CellMouseEnter", f.dgvDimensions, New DataGridViewCellEventArgs(f.dgvDimensions.Columns("DimensionName").Index, -1))
         f.smiSearchFor.PerformClick()
@@ -118,7 +98,7 @@ Public Class CustomizeTests
     ''' </summary>
     <Test>
     Public Sub TheViewDialogHidesAndMovesColumnsAndTheSavedViewSurvivesARestart()
-        Dim f As FrmMain = Start()
+        Dim f As FrmMain = form
         f.smiCustomizeCurrentView.PerformClick()
         Dim dlg As AnsichtAnpassen = OpenDialog(Of AnsichtAnpassen)()
         Assert.IsFalse(f.Enabled)
@@ -126,12 +106,15 @@ Public Class CustomizeTests
         dlg.ListBox2.SelectedItem = f.dgvDimensions.Columns("Nominal")
         dlg.btn_Remove.PerformClick()
         Assert.IsFalse(f.dgvDimensions.Columns("Nominal").Visible)
+        dlg.ListBox2.ClearSelected()
+        dlg.ListBox2.SelectedItem = f.dgvDimensions.Columns("KField2006")
+        dlg.btn_Remove.PerformClick()
         dlg.btn_OK.PerformClick()
         Assert.IsTrue(f.Enabled)
         Assert.IsTrue(File.Exists(savedFiles(0)))
         Dim view() As String = ViewState(f.dgvDimensions)
 
-        f = Start()
+        f = Restart()
         CollectionAssert.AreEqual(view, ViewState(f.dgvDimensions))
         f.smiCustomizeCurrentViewTabPage.PerformClick()
         dlg = OpenDialog(Of AnsichtAnpassen)()
@@ -149,7 +132,7 @@ Public Class CustomizeTests
 
     <Test>
     Public Sub TheKFieldDialogChangesTheTextsAndValuesOfferedAndTheyStayAfterARestart()
-        Dim f As FrmMain = Start()
+        Dim f As FrmMain = form
         f.smiCustomizeKFields.PerformClick()
         Dim dlg As KFelderAnpassen = OpenDialog(Of KFelderAnpassen)()
         dlg.ListBox1.SelectedIndex = 0
@@ -161,14 +144,14 @@ Public Class CustomizeTests
         CollectionAssert.AreEqual({"Four", "0,1,2,Four"}, K2005OfLoc1X(f))
         Assert.IsTrue(File.Exists(savedFiles(1)))
 
-        f = Start()
+        f = Restart()
         CollectionAssert.AreEqual({"Four", "0,1,2,Four"}, K2005OfLoc1X(f))
         CollectionAssert.IsEmpty(boxes.Messages)
     End Sub
 
     <Test>
     Public Sub AKFieldCustomizationWrittenToAFileReadsBackTheSameList()
-        Dim f As FrmMain = Start()
+        Dim f As FrmMain = form
         mySupportedKFelder("K2005").KFeldItems(3).IsKFeldValueUsed = False
         mySupportedKFelder("K2006").KFeldItems(1).KFeldDisplayValue = "Yes"
         Dim written() As String = KFieldState(mySupportedKFelder)
@@ -185,7 +168,7 @@ Public Class CustomizeTests
 
     <Test>
     Public Sub TheColourDialogColoursTheRightClickedLaserColumnHeader()
-        Dim f As FrmMain = Start()
+        Dim f As FrmMain = form
         Dim header As DataGridViewColumnHeaderCell = f.dgvLaserFeatures.Columns("F_THICKNESS").HeaderCell
         Dim iColumn As Integer = header.ColumnIndex
         Reach.CallPrivate(f, "dgvPPFeatures_CellMouseEnter", f.dgvLaserFeatures, New DataGridViewCellEventArgs(iColumn, -1))
@@ -207,7 +190,7 @@ Public Class CustomizeTests
     ''' </summary>
     <Test>
     Public Sub TheSavedViewListsTheColumnsInDisplayOrder()
-        Dim f As FrmMain = Start()
+        Dim f As FrmMain = form
         f.smiCustomizeCurrentView.PerformClick()
         Dim dlg As AnsichtAnpassen = OpenDialog(Of AnsichtAnpassen)()
         dlg.btn_ResetAllColumns.PerformClick()
@@ -239,7 +222,7 @@ Public Class CustomizeTests
 
     <Test>
     Public Sub AKFieldValueInUseCannotBeSwitchedOff()
-        Dim f As FrmMain = Start()
+        Dim f As FrmMain = form
         f.smiCustomizeKFields.PerformClick()
         Dim dlg As KFelderAnpassen = OpenDialog(Of KFelderAnpassen)()
         dlg.ListBox1.SelectedIndex = 0

@@ -109,6 +109,12 @@ Public MustInherit Class ProgramTest
         Global.My.MySettings.Default.sSelectedLanguage = sLanguage
         host = New TestHost(sProgram)
         boxes = New MessageBoxWatcher
+        Return Restart()
+    End Function
+
+    ''' <summary>Starts the main form (again) on the same host and settings.</summary>
+    Protected Function Restart() As FeatureEdit.FrmMain
+        form?.Dispose()
         form = Global.My.MyProject.Forms.FrmMain
         form.Show()
         Application.DoEvents()
