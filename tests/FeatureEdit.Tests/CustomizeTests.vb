@@ -45,8 +45,11 @@ Public Class CustomizeTests
 
     ''' <summary>
     ''' Types a file name into the open or save file dialog and presses its Open or Save button.
+    ''' Mono's file dialog opens in the desktop folder and stops with a message where the machine
+    ''' has none, as a user's machine has.
     ''' </summary>
     Private Shared Sub AnswerFileDialog(ByVal sFile As String)
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
         WhenOpen("DialogForm", Sub(box)
                                    Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
                                    Dim dlg As Object = box.GetType().GetField("owner", flags).GetValue(box)
