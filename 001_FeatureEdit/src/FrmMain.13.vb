@@ -327,12 +327,14 @@ Partial Public Class FrmMain
     ''' The picture of a feature type; Empty for a type without one.
     ''' </summary>
     Friend Function GetImageFromFeaturetype(ByVal iType As OBTYPE) As Bitmap
+        ' A laser type shows the picture of the contact type it pairs with.
+        If ContactAndLaserFeaturetypes.ContainsValue(iType) Then iType = GetFeaturetypeOfTheOtherKind(iType)
         Select Case iType
-            Case OBTYPE.AUTO_VECTOR_POINT, OBTYPE.LASER_VECTOR_POINT
+            Case OBTYPE.AUTO_VECTOR_POINT
                 Return My.Resources.Auto_vector_feature
-            Case OBTYPE.AUTO_SURFACE_POINT, OBTYPE.LASER_SURFACE_POINT
+            Case OBTYPE.AUTO_SURFACE_POINT
                 Return My.Resources.Auto_surface_Feature
-            Case OBTYPE.AUTO_EDGE_POINT, OBTYPE.LASER_EDGE_POINT
+            Case OBTYPE.AUTO_EDGE_POINT
                 Return My.Resources.Auto_edge_feature
             Case OBTYPE.AUTO_ANGLE_POINT
                 Return My.Resources.Auto_angle_feature
@@ -342,25 +344,25 @@ Partial Public Class FrmMain
                 Return My.Resources.Auto_high_feature
             Case OBTYPE.AUTO_LINE
                 Return My.Resources.Auto_line_feature
-            Case OBTYPE.AUTO_CIRCLE, OBTYPE.LASER_CIRCLE
+            Case OBTYPE.AUTO_CIRCLE
                 Return My.Resources.Auto_circle_feature
             Case OBTYPE.AUTO_ELLIPSE
                 Return My.Resources.Auto_ellipse_feature
-            Case OBTYPE.AUTO_SQUARE_SLOT, OBTYPE.LASER_SQUARE_SLOT
+            Case OBTYPE.AUTO_SQUARE_SLOT
                 Return My.Resources.Auto_squareslot_feature
-            Case OBTYPE.AUTO_ROUND_SLOT, OBTYPE.LASER_ROUND_SLOT
+            Case OBTYPE.AUTO_ROUND_SLOT
                 Return My.Resources.Auto_roundslot_feature
             Case OBTYPE.AUTO_NOTCH_SLOT
                 Return My.Resources.Auto_notchslot_feature
-            Case OBTYPE.AUTO_POLYGON, OBTYPE.LASER_POLYGON
+            Case OBTYPE.AUTO_POLYGON
                 Return My.Resources.Auto_polygon_feature
-            Case OBTYPE.AUTO_CYLINDER, OBTYPE.LASER_CYLINDER
+            Case OBTYPE.AUTO_CYLINDER
                 Return My.Resources.Auto_cylinder_feature
             Case OBTYPE.AUTO_CONE
                 Return My.Resources.Auto_cone_feature
-            Case OBTYPE.AUTO_SPHERE, OBTYPE.LASER_SPHERE
+            Case OBTYPE.AUTO_SPHERE
                 Return My.Resources.Auto_sphere_feature
-            Case OBTYPE.AUTO_PLANE, OBTYPE.LASER_PLANE
+            Case OBTYPE.AUTO_PLANE
                 Return My.Resources.Auto_plane_feature
             Case Else
                 Return My.Resources.Empty
