@@ -56,10 +56,24 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub UseTheValueOfTheClickedCellForTheRows(ByVal eRows As RowsToUse)
         Dim curDGV As DataGridView = TheDataGridViewOnTheSelectedTab()
+        Dim oValue As Object = curDGV.Rows(mouseLocation.RowIndex).Cells(mouseLocation.ColumnIndex).Value
+
+        For Each row As DataGridViewRow In TheRowsToUse(curDGV, eRows)
+            If Not row.Cells(mouseLocation.ColumnIndex).ReadOnly Then
+                row.Cells(mouseLocation.ColumnIndex).Value = oValue
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The rows of the grid that an item for all, the selected or the same type rows acts on; the
+    ''' type is that of the clicked row (mouseLocation).
+    ''' </summary>
+    Private Function TheRowsToUse(ByVal curDGV As DataGridView, ByVal eRows As RowsToUse) As List(Of DataGridViewRow)
         Dim clickedRow As DataGridViewRow = curDGV.Rows(mouseLocation.RowIndex)
-        Dim oValue As Object = clickedRow.Cells(mouseLocation.ColumnIndex).Value
         ' The dimension grid keeps the type of a row in its own column.
         Dim sTypeColumn As String = If(curDGV Is dgvDimensions, "DimensionTypeID", "FeatureTypeID")
+        Dim rows As New List(Of DataGridViewRow)
 
         For Each row As DataGridViewRow In curDGV.Rows
             Select Case eRows
@@ -68,11 +82,10 @@ Partial Public Class FrmMain
                 Case RowsToUse.OfThisType
                     If Not Equals(row.Cells(sTypeColumn).Value, clickedRow.Cells(sTypeColumn).Value) Then Continue For
             End Select
-            If Not row.Cells(mouseLocation.ColumnIndex).ReadOnly Then
-                row.Cells(mouseLocation.ColumnIndex).Value = oValue
-            End If
+            rows.Add(row)
         Next
-    End Sub
+        Return rows
+    End Function
 
     ''' <summary>
     ''' Turns the clicked feature into the type of the other kind (contact or laser) that stands
@@ -82,17 +95,49 @@ Partial Public Class FrmMain
     Private Sub smiUseToggleForThisFeatures_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles smiUseToggleToLaserForThisFeatures.Click, smiUseToggleToContactForThisFeatures.Click
         Try
             Dim curDGV As DataGridView = TheDataGridViewOnTheSelectedTab()
-            Dim sFeatureName As String = curDGV.Rows(mouseLocation.RowIndex).Cells("FeatureName").Value.ToString
-
-            cmd = cmds.Item(sFeatureName)
-            Dim iNewType As OBTYPE = GetFeaturetypeOfTheOtherKind(cmd.Type)
-            cmd.Type = iNewType
-            cmd.SetToggleString(1, CType(303, ENUM_FIELD_TYPES), iNewType)
-
-            ToolStripButtonRefresh_Click(sender, e)
+            ToggleTheFeatures({curDGV.Rows(mouseLocation.RowIndex)})
         Catch ex As Exception
             GenericExeptionMessage(ex, "smiUseToggleForThisFeatures_Click")
         End Try
+    End Sub
+
+    Private Sub smiUseToggleForAllFeatures_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles smiUseToggleToLaserForAllFeatures.Click, smiUseToggleToContactForAllFeatures.Click
+        Try
+            ToggleTheFeatures(TheRowsToUse(TheDataGridViewOnTheSelectedTab(), RowsToUse.All))
+        Catch ex As Exception
+            GenericExeptionMessage(ex, "smiUseToggleForAllFeatures_Click")
+        End Try
+    End Sub
+
+    Private Sub smiUseToggleForAllFeaturesOfThisType_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles smiUseToggleToLaserForAllFeaturesOfThisType.Click, smiUseToggleToContactForAllFeaturesOfThisType.Click
+        Try
+            ToggleTheFeatures(TheRowsToUse(TheDataGridViewOnTheSelectedTab(), RowsToUse.OfThisType))
+        Catch ex As Exception
+            GenericExeptionMessage(ex, "smiUseToggleForAllFeaturesOfThisType_Click")
+        End Try
+    End Sub
+
+    Private Sub smiUseToggleForAllMarkedFeatures_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles smiUseToggleToLaserForAllMarkedFeatures.Click, smiUseToggleToContactForAllMarkedFeatures.Click
+        Try
+            ToggleTheFeatures(TheRowsToUse(TheDataGridViewOnTheSelectedTab(), RowsToUse.Selected))
+        Catch ex As Exception
+            GenericExeptionMessage(ex, "smiUseToggleForAllMarkedFeatures_Click")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Turns the feature of each row into its type of the other kind (Type and toggle 303); a type
+    ''' without a pair keeps its type. The part program is then read again once.
+    ''' </summary>
+    Private Sub ToggleTheFeatures(ByVal rows As IEnumerable(Of DataGridViewRow))
+        For Each row As DataGridViewRow In rows
+            cmd = cmds.Item(row.Cells("FeatureName").Value.ToString)
+            Dim iNewType As OBTYPE = GetFeaturetypeOfTheOtherKind(cmd.Type)
+            cmd.Type = iNewType
+            cmd.SetToggleString(1, CType(303, ENUM_FIELD_TYPES), iNewType)
+        Next
+
+        ToolStripButtonRefresh_Click(Me, EventArgs.Empty)
     End Sub
 
 End Class

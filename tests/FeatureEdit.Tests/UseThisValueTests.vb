@@ -87,4 +87,28 @@ Public Class UseThisValueTests
         StringAssert.Contains("TYPE=AUTO_ROUND_SLOT ID=LSLT1 ", host.Text())
         CollectionAssert.IsEmpty(boxes.Messages)
     End Sub
+    <Test>
+    Public Sub ToggleAllFeaturesOfThisTypeTheSelectedAndAll()
+        Dim dgv As DataGridView = form.dgvContactFeatures
+        Click(dgv, Row(dgv, "CIR1").Index, "FeatureTypeID", form.smiUseToggleToLaserForAllFeaturesOfThisType)
+        CollectionAssert.AreEqual({"PNT1", "PNT2", "CYL1"}, Column(dgv, "FeatureName"))
+        StringAssert.Contains("TYPE=LASER_CIRCLE ID=CIR1 ", host.Text())
+        StringAssert.Contains("TYPE=LASER_CIRCLE ID=CIR2 ", host.Text())
+        StringAssert.Contains("TYPE=AUTO_VECTOR_POINT ID=PNT1 ", host.Text())
+
+        dgv.ClearSelection()
+        Row(dgv, "PNT1").Selected = True
+        Row(dgv, "CYL1").Selected = True
+        Click(dgv, Row(dgv, "PNT1").Index, "FeatureTypeID", form.smiUseToggleToLaserForAllMarkedFeatures)
+        CollectionAssert.AreEqual({"PNT2"}, Column(dgv, "FeatureName"))
+        StringAssert.Contains("TYPE=LASER_VECTOR_POINT ID=PNT1 ", host.Text())
+        StringAssert.Contains("TYPE=LASER_CYLINDER ID=CYL1 ", host.Text())
+
+        Click(dgv, 0, "FeatureTypeID", form.smiUseToggleToLaserForAllFeatures)
+        Assert.AreEqual(0, dgv.Rows.Count)
+        StringAssert.Contains("TYPE=LASER_SURFACE_POINT ID=PNT2 ", host.Text())
+        StringAssert.Contains("TYPE=LASER_ROUND_SLOT ID=LSLT1 ", host.Text())
+        Assert.AreEqual(8, form.dgvLaserFeatures.Rows.Count)
+        CollectionAssert.IsEmpty(boxes.Messages)
+    End Sub
 End Class
