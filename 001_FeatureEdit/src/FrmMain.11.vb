@@ -320,6 +320,9 @@ Partial Public Class FrmMain
                 ' The tab count can change after reloading, so the old index is reused only if it
                 ' is still in range.
                 Dim Tabindex As Integer = FeatureTypeTab.SelectedIndex
+                ' Under Mono, clearing the pages moves the focus of a grid in edit mode onto the
+                ' emptied tab control, which then throws; so the tab control takes it first.
+                FeatureTypeTab.Focus()
                 FeatureTypeTab.TabPages.Clear()
                 ReadTheCommandsFromTheActivePartProgramm()
                 FillTheDimensionsDataGridViewWithPCDDimensions()

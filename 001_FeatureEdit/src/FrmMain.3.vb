@@ -338,6 +338,8 @@ Partial Public Class FrmMain
                 ' that panel.
                 ToolStripContainer1.TopToolStripPanel.Join(ToolStripMain)
                 ToolStripMain.Dock = DockStyle.Top
+                ' Mono keeps the height the toolbar had on the left; one row of buttons is enough.
+                ToolStripMain.Height = ToolStripMain.Items.Cast(Of ToolStripItem).Max(Function(item) item.GetPreferredSize(Size.Empty).Height + item.Margin.Vertical) + ToolStripMain.Padding.Vertical
                 FeatureTypeTab.Alignment = TabAlignment.Top
             Else
                 ' Here the tab alignment is set before the toolbar's Dock, the reverse of the

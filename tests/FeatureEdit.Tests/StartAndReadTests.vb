@@ -169,4 +169,33 @@ Public Class StartAndReadTests
         Assert.IsTrue(f.cmsColumnHeaderCells.Visible)
         f.cmsColumnHeaderCells.Close()
     End Sub
+
+    <Test>
+    Public Sub RefreshWhileACellIsEditedKeepsTheWindowAndItsGrids()
+        Dim f As FrmMain = Start(TestHost.Example())
+        f.dgvContactFeatures.CurrentCell = Row(f.dgvContactFeatures, "PNT2").Cells("F_DEPTH")
+        Assert.IsTrue(f.dgvContactFeatures.IsCurrentCellInEditMode)
+        f.ToolStripButtonRefresh.PerformClick()
+        Application.DoEvents()
+        Assert.IsTrue(f.Visible)
+        Assert.AreEqual(3, f.FeatureTypeTab.TabPages.Count)
+        Assert.AreEqual(5, f.dgvContactFeatures.Rows.Count)
+        CollectionAssert.IsEmpty(boxes.Messages)
+    End Sub
+
+    <Test>
+    Public Sub BackInPortraitTheToolbarIsOneRowOnTopOfTheTabs()
+        Dim f As FrmMain = Start(TestHost.Example())
+        f.Size = New Drawing.Size(900, 500)
+        Application.DoEvents()
+        Assert.AreEqual(TabAlignment.Left, f.FeatureTypeTab.Alignment)
+        f.Size = New Drawing.Size(400, 700)
+        Application.DoEvents()
+        Assert.AreEqual(TabAlignment.Top, f.FeatureTypeTab.Alignment)
+        Dim toolbar As Drawing.Rectangle = f.RectangleToClient(f.ToolStripMain.RectangleToScreen(f.ToolStripMain.ClientRectangle))
+        Dim tabs As Drawing.Rectangle = f.RectangleToClient(f.FeatureTypeTab.RectangleToScreen(f.FeatureTypeTab.ClientRectangle))
+        Assert.Less(toolbar.Height, 2 * f.ToolStripButtonRefresh.GetPreferredSize(Drawing.Size.Empty).Height)
+        Assert.GreaterOrEqual(tabs.Top, toolbar.Bottom)
+        Assert.Greater(tabs.Height, 500)
+    End Sub
 End Class
