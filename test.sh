@@ -3,7 +3,7 @@
 # Needs a display for Windows Forms: with none set, it runs under xvfb-run.
 set -euo pipefail
 cd "$(dirname "$0")"
-if [ -z "${DISPLAY:-}" ]; then exec xvfb-run -a "$0" "$@"; fi
+if [ -z "${DISPLAY:-}" ]; then exec xvfb-run -a -s "-screen 0 1280x1024x24" "$0" "$@"; fi
 dotnet build tests/FeatureEdit.Tests/FeatureEdit.Tests.vbproj -c Release -nologo -v q -clp:ErrorsOnly
 bash stubs/PCDLRN/build-host.sh "$PWD/bin" >/dev/null
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')

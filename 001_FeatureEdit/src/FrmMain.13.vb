@@ -4,6 +4,7 @@ Imports PCDLRN
 Namespace FeatureEdit
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
+    Implements IMessageFilter
 
 #Region " Grid columns "
 
@@ -130,20 +131,36 @@ Partial Public Class FrmMain
     End Sub
 
     ''' <summary>
-    ''' Mono's DataGridView opens no cell or header menu on a right click; this opens the menu that
-    ''' the program attached to the clicked header cell or column.
+    ''' Mono's DataGridView takes the right button for the left one: it sorts on a header, begins
+    ''' the edit of a cell (opening a drop-down list, flipping a check box), selects the row and
+    ''' hands the menu request on to the tab page. So the right button does not reach the grids of
+    ''' this form: its release raises what the program listens to (the mouse entering the cell,
+    ''' even a header cell, and the laser grid's CellMouseDown) and opens the menu that the program
+    ''' attached to the clicked header cell or column.
     ''' </summary>
-    Private Sub dgv_CellMouseClick(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles dgvContactFeatures.CellMouseClick, dgvLaserFeatures.CellMouseClick, dgvDimensions.CellMouseClick
-        Try
-            Dim curDGV As DataGridView = CType(sender, DataGridView)
-            If e.Button <> MouseButtons.Right Or e.ColumnIndex < 0 Then Exit Sub
-            Dim menu As ContextMenuStrip = curDGV.Columns(e.ColumnIndex).ContextMenuStrip
-            If e.RowIndex < 0 Then menu = curDGV.Columns(e.ColumnIndex).HeaderCell.ContextMenuStrip
-            If menu IsNot Nothing Then menu.Show(curDGV, curDGV.PointToClient(Cursor.Position))
-        Catch ex As Exception
-            GenericExeptionMessage(ex, "dgv_CellMouseClick")
-        End Try
-    End Sub
+    Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+        Const WM_RBUTTONDOWN As Integer = &H204
+        Const WM_RBUTTONUP As Integer = &H205
+        If m.Msg <> WM_RBUTTONDOWN And m.Msg <> WM_RBUTTONUP Then Return False
+        Dim curDGV As DataGridView = TryCast(Control.FromHandle(m.HWnd), DataGridView)
+        If Not {dgvContactFeatures, dgvLaserFeatures, dgvDimensions}.Contains(curDGV) Then Return False
+        If m.Msg = WM_RBUTTONUP Then
+            Try
+                Dim pt As Point = curDGV.PointToClient(Cursor.Position)
+                Dim hit As DataGridView.HitTestInfo = curDGV.HitTest(pt.X, pt.Y)
+                If hit.ColumnIndex >= 0 Then
+                    dgvPPFeatures_CellMouseEnter(curDGV, New DataGridViewCellEventArgs(hit.ColumnIndex, hit.RowIndex))
+                    If curDGV Is dgvLaserFeatures Then dgvLaserFeatures_CellMouseDown(curDGV, New DataGridViewCellMouseEventArgs(hit.ColumnIndex, hit.RowIndex, pt.X, pt.Y, New MouseEventArgs(MouseButtons.Right, 1, pt.X, pt.Y, 0)))
+                    Dim menu As ContextMenuStrip = curDGV.Columns(hit.ColumnIndex).ContextMenuStrip
+                    If hit.RowIndex < 0 Then menu = curDGV.Columns(hit.ColumnIndex).HeaderCell.ContextMenuStrip
+                    If menu IsNot Nothing Then menu.Show(curDGV, pt)
+                End If
+            Catch ex As Exception
+                GenericExeptionMessage(ex, "PreFilterMessage")
+            End Try
+        End If
+        Return True
+    End Function
 
     Private Sub SetTheVisibilityOfTheColumnsOnTheContactDataGridView()
         With myAutoFeatureColumns

@@ -320,6 +320,7 @@ Partial Public Class FrmMain
             InitializeTheContextMenusForTheFeaturesDataGridViewCells(dgvLaserFeatures)
             InitializeTheContextMenusForTheFeaturesDataGridViewCells(dgvContactFeatures)
             LocalizeTheApplication()
+            System.Windows.Forms.Application.AddMessageFilter(Me)
             Me.Text = Text & " " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Build
         Catch ex As Exception
             GenericExeptionMessage(ex, "FrmMain_Load")
@@ -366,6 +367,7 @@ Partial Public Class FrmMain
         Catch ex As Exception
             GenericExeptionMessage(ex, "FrmMain_Disposed")
         Finally
+            System.Windows.Forms.Application.RemoveMessageFilter(Me)
             If pcd IsNot Nothing Then
                 pcd.Visible = True
             End If

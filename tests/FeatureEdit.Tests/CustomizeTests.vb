@@ -81,8 +81,7 @@ Public Class CustomizeTests
     <Test>
     Public Sub SearchForSelectsTheMatchingRowsOfTheClickedColumn()
         Dim f As FrmMain = form
-        f.FeatureTypeTab.SelectedTab = f.FeatureTypeTab.TabPages("Dimensions")
-        Reach.CallPrivate(f, "dgvPPFeatures_CellMouseEnter", f.dgvDimensions, New DataGridViewCellEventArgs(f.dgvDimensions.Columns("DimensionName").Index, -1))
+        RightClick(f.dgvDimensions, "DimensionName", -1).Close()
         f.smiSearchFor.PerformClick()
         Dim dlg As DialogElementSuchen = OpenDialog(Of DialogElementSuchen)()
         Assert.IsFalse(f.Enabled)
@@ -173,10 +172,7 @@ Public Class CustomizeTests
     Public Sub TheColourDialogColoursTheRightClickedLaserColumnHeader()
         Dim f As FrmMain = form
         Dim header As DataGridViewColumnHeaderCell = f.dgvLaserFeatures.Columns("F_THICKNESS").HeaderCell
-        Dim iColumn As Integer = header.ColumnIndex
-        Reach.CallPrivate(f, "dgvPPFeatures_CellMouseEnter", f.dgvLaserFeatures, New DataGridViewCellEventArgs(iColumn, -1))
-        Reach.CallPrivate(f, "dgvLaserFeatures_CellMouseDown", f.dgvLaserFeatures, New DataGridViewCellMouseEventArgs(iColumn, -1, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)))
-        Assert.AreSame(f.cmsChangeColor, header.ContextMenuStrip)
+        RightClick(f.dgvLaserFeatures, "F_THICKNESS", -1).Close()
         WhenOpen("frmColorSelectDialog", Sub(dlg)
                                              Dim tv As TreeView = CType(dlg, frmColorSelectDialog).TV
                                              tv.SelectedNode = tv.Nodes.Cast(Of TreeNode).First(Function(n) n.ToolTipText = "Gold")

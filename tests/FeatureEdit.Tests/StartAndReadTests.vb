@@ -158,17 +158,6 @@ Public Class StartAndReadTests
         dialog.Close()
         Assert.IsTrue(f.Enabled)
     End Sub
-    <Test>
-    Public Sub ARightClickOpensTheMenuOfTheCellOrHeader()
-        Dim f As FrmMain = Start(TestHost.Example())
-        Dim column As Integer = f.dgvDimensions.Columns("DimensionName").Index
-        RightClick(f.dgvDimensions, "DimensionName", 0)
-        Assert.IsTrue(f.cmsDimensonNameCells.Visible)
-        f.cmsDimensonNameCells.Close()
-        CallPrivate(f, "dgv_CellMouseClick", f.dgvDimensions, New DataGridViewCellMouseEventArgs(column, -1, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)))
-        Assert.IsTrue(f.cmsColumnHeaderCells.Visible)
-        f.cmsColumnHeaderCells.Close()
-    End Sub
 
     <Test>
     Public Sub RefreshWhileACellIsEditedKeepsTheWindowAndItsGrids()

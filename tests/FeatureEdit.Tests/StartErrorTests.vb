@@ -8,13 +8,6 @@ Imports System.Threading
 <TestFixture>
 Public Class StartErrorTests
 
-    Private Shared Function Xdotool(ByVal sArgs As String) As String
-        Dim p As Process = Process.Start(New ProcessStartInfo("xdotool", sArgs) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim sOut As String = p.StandardOutput.ReadToEnd()
-        p.WaitForExit()
-        Return sOut.Trim()
-    End Function
-
     ''' <summary>Starts the program, waits for a message box with this caption, answers it and
     ''' returns whether the program then ended.</summary>
     Private Shared Function EndsAfterMessage(ByVal sCaption As String) As Boolean

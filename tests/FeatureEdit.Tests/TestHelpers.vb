@@ -82,9 +82,17 @@ Public Class MessageBoxWatcher
 End Class
 
 ''' <summary>
-''' Calls the private members of a form the way its events would.
+''' Calls the private members of a form the way its events would, and sends input through the X
+''' display.
 ''' </summary>
 Public Module Reach
+    Public Function Xdotool(ByVal sArgs As String) As String
+        Dim p As Process = Process.Start(New ProcessStartInfo("xdotool", sArgs) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim sOut As String = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Return sOut.Trim()
+    End Function
+
     Public Function CallPrivate(ByVal target As Object, ByVal sName As String, ParamArray args() As Object) As Object
         Return target.GetType().GetMethod(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, args)
     End Function
@@ -133,13 +141,28 @@ Public MustInherit Class ProgramTest
         Return dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(nameColumn).Value) = sName)
     End Function
 
-    ''' <summary>What a right-click into a cell of a grid on its tab does: the mouse enters the
-    ''' cell and the menu of its column opens. Returns that menu.</summary>
+    ''' <summary>A right-click with the mouse, sent through the X display, into a cell of a grid
+    ''' on its tab or, with row -1, into its column header. Returns the menu of that header or
+    ''' column once it shows.</summary>
     Protected Function RightClick(ByVal dgv As DataGridView, ByVal sColumn As String, ByVal iRow As Integer) As ContextMenuStrip
-        Dim iColumn As Integer = dgv.Columns(sColumn).Index
+        Dim column As DataGridViewColumn = dgv.Columns(sColumn)
         form.FeatureTypeTab.SelectedTab = CType(dgv.Parent, TabPage)
-        CallPrivate(form, "dgvPPFeatures_CellMouseEnter", dgv, New DataGridViewCellEventArgs(iColumn, iRow))
-        CallPrivate(form, "dgv_CellMouseClick", dgv, New DataGridViewCellMouseEventArgs(iColumn, iRow, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)))
-        Return dgv.Columns(sColumn).ContextMenuStrip
+        ' Scrolled as the user does, so that the column shows second; Mono's grid does not take
+        ' FirstDisplayedScrollingColumnIndex.
+        dgv.GetType().GetField("first_col_index", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(dgv, Math.Max(0, column.DisplayIndex - 1))
+        dgv.Invalidate()
+        Application.DoEvents()
+        Dim cell As Drawing.Rectangle = dgv.GetCellDisplayRectangle(column.Index, iRow, True)
+        Dim pt As Drawing.Point = dgv.PointToScreen(New Drawing.Point(cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2))
+        Xdotool(String.Format("mousemove {0} {1} click 3", pt.X, pt.Y))
+        Dim menu As ContextMenuStrip = Nothing
+        For i As Integer = 1 To 100
+            Application.DoEvents()
+            menu = If(iRow < 0, column.HeaderCell.ContextMenuStrip, column.ContextMenuStrip)
+            If menu IsNot Nothing AndAlso menu.Visible Then Exit For
+            Thread.Sleep(20)
+        Next
+        Application.DoEvents()
+        Return menu
     End Function
 End Class

@@ -111,4 +111,47 @@ Public Class UseThisValueTests
         Assert.AreEqual(8, form.dgvLaserFeatures.Rows.Count)
         CollectionAssert.IsEmpty(boxes.Messages)
     End Sub
+
+    <Test>
+    Public Sub TheRightButtonOpensTheMenuOfAHeaderOrCellAndLeavesTheGridAsItWas()
+        Dim dgv As DataGridView = form.dgvContactFeatures
+        Dim names() As Object = Column(dgv, "FeatureName")
+        RightClick(dgv, "FeatureName", -1)
+        Assert.IsNull(dgv.SortedColumn)
+        CollectionAssert.AreEqual(names, Column(dgv, "FeatureName"))
+
+        Dim menu As ContextMenuStrip = RightClick(form.dgvLaserFeatures, "F_THICKNESS", -1)
+        Assert.AreSame(form.cmsChangeColor, menu)
+        Assert.IsTrue(menu.Visible)
+        menu.Close()
+
+        Dim typeCell As DataGridViewCell = Row(dgv, "PNT2").Cells("THICKNESS_TYPE")
+        Click(dgv, typeCell.RowIndex, "THICKNESS_TYPE", form.smiUseThisThicknessTypeForAllFeatures)
+        Assert.AreNotSame(typeCell, dgv.CurrentCell)
+        CollectionAssert.AreEqual({"Actl", "Actl", "Actl", "Actl", "Actl"}, Column(dgv, "THICKNESS_TYPE"))
+
+        Dim pinCell As DataGridViewCell = Row(dgv, "CIR1").Cells("UsePin")
+        menu = RightClick(dgv, "UsePin", pinCell.RowIndex)
+        Assert.IsTrue(menu.Visible)
+        Assert.AreEqual(True, pinCell.EditedFormattedValue)
+        form.smiUseThisUsePinForAllFeatures.PerformClick()
+        menu.Close()
+        CollectionAssert.AreEqual({True, True, True, True, True}, Column(dgv, "UsePin"))
+        CollectionAssert.IsEmpty(boxes.Messages)
+    End Sub
+
+    <Test>
+    Public Sub InTheDimensionGridTheRightButtonOpensOnlyTheMenuOfTheCellOrHeader()
+        Dim dgv As DataGridView = form.dgvDimensions
+        Dim kField As Object = dgv.Rows(1).Cells("KField2005").Value
+        For Each click As Tuple(Of String, Integer, ContextMenuStrip) In {Tuple.Create("DimensionName", 0, form.cmsDimensonNameCells), Tuple.Create("KField2005", -1, form.cmsKFieldHeaderCells), Tuple.Create("KField2005", 1, form.cmsKFieldCells)}
+            Dim menu As ContextMenuStrip = RightClick(dgv, click.Item1, click.Item2)
+            Assert.AreSame(click.Item3, menu)
+            Assert.IsTrue(menu.Visible, click.Item1)
+            Assert.IsFalse(form.cmsDimensionsTabpage.Visible, click.Item1)
+            menu.Close()
+        Next
+        Assert.AreEqual(kField, dgv.Rows(1).Cells("KField2005").Value)
+        Assert.IsFalse(dgv.IsCurrentCellInEditMode AndAlso dgv.CurrentCell.ColumnIndex = dgv.Columns("KField2005").Index)
+    End Sub
 End Class
