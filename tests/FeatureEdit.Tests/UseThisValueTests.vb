@@ -87,6 +87,7 @@ Public Class UseThisValueTests
         StringAssert.Contains("TYPE=AUTO_ROUND_SLOT ID=LSLT1 ", host.Text())
         CollectionAssert.IsEmpty(boxes.Messages)
     End Sub
+
     <Test>
     Public Sub ToggleAllFeaturesOfThisTypeTheSelectedAndAll()
         Dim dgv As DataGridView = form.dgvContactFeatures
