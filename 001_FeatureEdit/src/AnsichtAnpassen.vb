@@ -222,7 +222,7 @@ Public Class AnsichtAnpassen
             'Das Datagridview einlesen
             Dim sFileName = sMySettingsPath & "\" & My.Settings.sDGVDimensionSettings
             'Es kommt noch die Bedingung hinzu das ein evt. "LocalAppData" Pfad bereinigt wird
-            sFileName = sFileName.Replace("\\", "\")
+            sFileName = sFileName.Substring(0, 1) & sFileName.Substring(1).Replace("\\", "\")
 
             Dim file As New FileInfo(sFileName)
             If Not file Is Nothing Then

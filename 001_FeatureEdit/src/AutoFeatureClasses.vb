@@ -85,6 +85,7 @@ End Class
 ''' One dimension of the part program. StartLocation, EndLocation and Axis start as new, empty
 ''' instances, so they are never Nothing until a setter assigns Nothing.
 ''' </summary>
+<Serializable> _
 Public Class oOnePPDimension
     Protected _name As String
     Public Overridable Property Name As String
@@ -968,11 +969,11 @@ Public Class oDGVSettings
     ''' </summary>
     Public Shared Function XmlDeserialize(ByVal Dateiname As String) As oDGVSettings
         Dim Deserializer As New System.Xml.Serialization.XmlSerializer(GetType(oDGVSettings))
-        Dim TextReader As New System.IO.StreamReader(Dateiname)
-        Dim Einstellungen As oDGVSettings
-        Einstellungen = CType(Deserializer.Deserialize(TextReader), oDGVSettings)
-        TextReader.Close()
-        Return Einstellungen
+        Using TextReader As New System.IO.StreamReader(Dateiname)
+            Dim Einstellungen As oDGVSettings
+            Einstellungen = CType(Deserializer.Deserialize(TextReader), oDGVSettings)
+            Return Einstellungen
+        End Using
     End Function
 
     ''' <summary>

@@ -29,13 +29,15 @@ Partial Public Class FrmMain
                     Select Case myDataGridView.Columns(e.ColumnIndex).Name
                         Case "F_THICKNESS"
                             Dim doThicknessTest As Double
-                            If Not Double.TryParse(userEnteredValue, doThicknessTest) Then
+                            ' The dot form is read the same way on every system, whatever its
+                            ' decimal separator.
+                            If Not Double.TryParse(userEnteredValue, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, doThicknessTest) Then
                                 ' Text that is not a number keeps the cell in edit mode. A number
                                 ' outside [-10,10] is still accepted and only flagged with error
                                 ' text on the cell and the row.
                                 e.Cancel = True
                             Else
-                                If CDbl(userEnteredValue) <= 10 And CDbl(userEnteredValue) >= -10 Then
+                                If doThicknessTest <= 10 And doThicknessTest >= -10 Then
                                     MyCell.ErrorText = ""
                                     myDataGridView.Rows(e.RowIndex).ErrorText = ""
                                     ' Writing the dot form back keeps the stored thickness
@@ -123,10 +125,11 @@ Partial Public Class FrmMain
                     Select Case myDataGridView.Columns(e.ColumnIndex).Name
                         Case "F_THICKNESS"
                             ' Same comma-to-dot rule as in validation. Writing the value back
-                            ' makes every later reader see the dot form.
+                            ' makes every later reader see the dot form. Val reads the dot form on
+                            ' every system and an emptied cell as 0.
                             Dim MyThickness As String = myDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString.Replace(",", ".")
                             myDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = CStr(MyThickness)
-                            If CDbl(MyThickness) <= 10 And CDbl(MyThickness) >= -10 Then
+                            If Val(MyThickness) <= 10 And Val(MyThickness) >= -10 Then
                                 myDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).ErrorText = ""
                                 myDataGridView.Rows(e.RowIndex).ErrorText = ""
                                 myDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = CStr(MyThickness)

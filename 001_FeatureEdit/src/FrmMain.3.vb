@@ -299,9 +299,10 @@ Partial Public Class FrmMain
             Me.Top = pcd.Top + 25
             Me.Left = pcd.Left + 4
             Me.Height = pcd.Height - 50
-            ' When docked, PositionTheFormRelativeToTheEditWindow runs after the placement above,
-            ' so its position is the one that applies last.
-            If ToolStripButtonDockToPCDEditWindow.Checked Then
+            ' When docked in the last session, PositionTheFormRelativeToTheEditWindow runs after
+            ' the placement above, so its position is the one that applies last. The saved setting
+            ' is read here because InitializeTheToolStripButtons applies it to the button later.
+            If My.Settings.bDialogDocked Then
                 PositionTheFormRelativeToTheEditWindow()
             End If
             InitializeAndCustomizeTheSupportedKFields()
@@ -416,8 +417,9 @@ Partial Public Class FrmMain
             customizationFileName = settingsPath & "\" & My.Settings.sKFieldCustomization
             ' This collapses doubled separators, for example when InstallDir ends in a backslash:
             ' "D:\Tools\" & "\" & "Cfg" becomes "D:\Tools\Cfg". It is a single pass, so three
-            ' backslashes in a row become two.
-            customizationFileName = customizationFileName.Replace("\\", "\")
+            ' backslashes in a row become two. The first character is kept, so a network path keeps
+            ' its leading "\\".
+            customizationFileName = customizationFileName.Substring(0, 1) & customizationFileName.Substring(1).Replace("\\", "\")
             customizationFile = New FileInfo(customizationFileName)
             ' Without the customization file, the built-in list from GetSupportedKFields is used
             ' unchanged.

@@ -497,7 +497,7 @@ Partial Public Class FrmMain
                     If PartCounter <= myKFields.ArrKField2005.Length Then
                         curDimensionAxis.KField2005Value = myKFields.ArrKField2005(PartCounter - 1)
                     Else
-                        Dim arrKField2005() As String = .sDefaultKField2005.Split(CChar(","))
+                        Dim arrKField2005() As String = If(.sDefaultKField2005, "").Split(CChar(","))
                         If PartCounter <= arrKField2005.Length Then
                             curDimensionAxis.KField2005Value = arrKField2005(PartCounter - 1)
                         Else
@@ -531,7 +531,7 @@ Partial Public Class FrmMain
                     If PartCounter <= myKFields.ArrKField2006.Length Then
                         curDimensionAxis.KField2006Value = myKFields.ArrKField2006(PartCounter - 1)
                     Else
-                        Dim arrKField2006() As String = .sDefaultKField2006.Split(CChar(","))
+                        Dim arrKField2006() As String = If(.sDefaultKField2006, "").Split(CChar(","))
                         If PartCounter <= arrKField2006.Length Then
                             curDimensionAxis.KField2006Value = arrKField2006(PartCounter - 1)
                         Else
@@ -550,7 +550,7 @@ Partial Public Class FrmMain
                         If PartCounter <= arrKField2434.Length Then
                             curDimensionAxis.KField2434Value = arrKField2434(PartCounter - 1)
                         Else
-                            curDimensionAxis.KField2434Value = .sDefaultKField2434
+                            curDimensionAxis.KField2434Value = "0"
                         End If
                     End If
 
@@ -564,7 +564,7 @@ Partial Public Class FrmMain
                     If PartCounter <= myKFields.ArrKField2434.Length Then
                         curDimensionAxis.KField2434Value = myKFields.ArrKField2434(PartCounter - 1)
                     Else
-                        Dim arrKField2434() As String = .sDefaultKField2434.Split(CChar(","))
+                        Dim arrKField2434() As String = If(.sDefaultKField2434, "").Split(CChar(","))
                         If PartCounter <= arrKField2434.Length Then
                             curDimensionAxis.KField2434Value = arrKField2434(PartCounter - 1)
                         Else

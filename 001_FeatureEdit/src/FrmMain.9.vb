@@ -386,11 +386,12 @@ Partial Public Class FrmMain
             curDimension = cmd.DimensionCommand
 
             ' Read-only tolerance cells are skipped, so only tolerances that are editable for this
-            ' dimension are written. CDbl throws on text that is not numeric. The exception then
+            ' dimension are written. A comma is read as the decimal separator, as in validation,
+            ' the same way on every system. Text that is not numeric throws. The exception then
             ' stops the write for this row, and WasModified stays True.
             If Not dgvDimensions.Rows(iRowIndex).Cells("UpperTol").ReadOnly Then
                 Dim dGoal1 As Double
-                dGoal1 = CDbl(dgvDimensions.Rows(iRowIndex).Cells("UpperTol").Value)
+                dGoal1 = Double.Parse(CStr(dgvDimensions.Rows(iRowIndex).Cells("UpperTol").Value).Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
                 curDimension.Plus = dGoal1
 
             End If
@@ -401,7 +402,7 @@ Partial Public Class FrmMain
                 ' The grid shows the lower tolerance with the opposite sign to the Minus property,
                 ' so it is negated before writing. For example, a cell value of -0.05 is written
                 ' as Minus = 0.05.
-                dGoal2 = CDbl(dgvDimensions.Rows(iRowIndex).Cells("LowerTol").Value) * -1
+                dGoal2 = Double.Parse(CStr(dgvDimensions.Rows(iRowIndex).Cells("LowerTol").Value).Replace(",", "."), Globalization.CultureInfo.InvariantCulture) * -1
                 curDimension.Minus = dGoal2
             End If
 

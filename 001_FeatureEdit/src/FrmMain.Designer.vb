@@ -204,7 +204,7 @@ Partial Class FrmMain
         '
         Me.ToolStripButtonDockToPCDEditWindow.Checked = My.MySettings.Default.bDockToPCDEditWindow
         Me.ToolStripButtonDockToPCDEditWindow.CheckOnClick = True
-        Me.ToolStripButtonDockToPCDEditWindow.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.ToolStripButtonDockToPCDEditWindow.CheckState = If(My.MySettings.Default.bDockToPCDEditWindow, System.Windows.Forms.CheckState.Checked, System.Windows.Forms.CheckState.Unchecked)
         Me.ToolStripButtonDockToPCDEditWindow.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
         Me.ToolStripButtonDockToPCDEditWindow.Image = CType(resources.GetObject("ToolStripButtonDockToPCDEditWindow.Image"), System.Drawing.Image)
         Me.ToolStripButtonDockToPCDEditWindow.ImageTransparentColor = System.Drawing.Color.Magenta

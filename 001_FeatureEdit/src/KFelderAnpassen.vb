@@ -81,8 +81,9 @@ Public Class KFelderAnpassen
             ' Write text to the file.
             Dim oFullPathToProgramConfigFile As String = mydocs + "\" + My.Settings.sKFieldCustomization
             ' Collapses a doubled separator when a part already ends or starts with one, e.g.
-            ' "C:\App\" + "\" + "k.xml" gives "C:\App\\k.xml", which becomes "C:\App\k.xml".
-            oFullPathToProgramConfigFile = oFullPathToProgramConfigFile.Replace("\\", "\")
+            ' "C:\App\" + "\" + "k.xml" gives "C:\App\\k.xml", which becomes "C:\App\k.xml". The first
+            ' character is kept, so a network path keeps its leading "\\".
+            oFullPathToProgramConfigFile = oFullPathToProgramConfigFile.Substring(0, 1) & oFullPathToProgramConfigFile.Substring(1).Replace("\\", "\")
 
             ' The file is written before the main window is rebuilt, so the rebuild reads the new
             ' K-field labels.
@@ -98,7 +99,7 @@ Public Class KFelderAnpassen
 
                 Call FrmMain.ReadTheCommandsFromTheActivePartProgramm()
                 Call FrmMain.FillTheDimensionsDataGridViewWithPCDDimensions()
-                If Not FrmMain.FeatureTypeTab.TabPages(index) Is Nothing Then
+                If index < FrmMain.FeatureTypeTab.TabPages.Count Then
                     FrmMain.FeatureTypeTab.SelectedIndex = index
                 End If
             End If

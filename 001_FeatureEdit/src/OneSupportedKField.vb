@@ -37,7 +37,7 @@ Public Class OneSupportedKField
 
     ''' <summary>
     ''' Default property: owner("1") gives the list index of the first item whose display text
-    ''' equals "1".
+    ''' equals "1", or -1 when none has it.
     ''' </summary>
     Default Public ReadOnly Property FindKFeldIndexByDisplayname(ByVal sDisplayValue As String) As Integer
         Get
@@ -46,6 +46,7 @@ Public Class OneSupportedKField
                     Return _KFeldItems.IndexOf(tempFeld)
                 End If
             Next
+            Return -1
 
         End Get
     End Property

@@ -1,5 +1,6 @@
 Imports System.Xml.Serialization
 Namespace FeatureEdit
+<Serializable()> _
 Public Class oCmdUid
     Protected _Lo As Integer
     Protected _Hi As Integer
@@ -59,11 +60,11 @@ Public Class SupportedKFields
     Public Sub XMLSerialize(ByVal Dateiname As String)
         Dim mySerializer As XmlSerializer = New XmlSerializer(GetType(SupportedKFields))
         ' StreamWriter creates the file or overwrites an existing one.
-        Dim myWriter As System.IO.StreamWriter = New System.IO.StreamWriter(Dateiname)
-        mySerializer.Serialize(myWriter, Me)
+        Using myWriter As System.IO.StreamWriter = New System.IO.StreamWriter(Dateiname)
+            mySerializer.Serialize(myWriter, Me)
 
-        myWriter.Flush()
-        myWriter.Close()
+            myWriter.Flush()
+        End Using
     End Sub
 
     'Deserialisierung

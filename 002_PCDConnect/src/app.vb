@@ -118,6 +118,8 @@ Public Class PCDConnect
                     End If
                 End If
             Next
+            oReturnCollection.Dispose()
+            oSearch.Dispose()
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, "GetProcessOwner", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -236,6 +238,7 @@ Public Class StringRes
         Do While D.MoveNext()
             Result = CType(D.Current, DictionaryEntry)
             If Result.Key.ToString = key Then
+                MyResXR.Close()
                 Return Result.Value.ToString
             End If
         Loop

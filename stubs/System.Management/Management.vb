@@ -4,6 +4,8 @@
 ' name with ".exe") and the method GetOwner, which reads the process's user from /proc.
 
 Public Class ManagementObjectSearcher
+    Implements IDisposable
+
     ''' <summary>The query is taken to be "Select * from Win32_Process", the only one asked.</summary>
     Public Sub New(queryString As String)
     End Sub
@@ -20,10 +22,14 @@ Public Class ManagementObjectSearcher
         Next
         Return New ManagementObjectCollection(found)
     End Function
+
+    ''' <summary>Holds nothing to release.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+    End Sub
 End Class
 
 Public Class ManagementObjectCollection
-    Implements IEnumerable
+    Implements IEnumerable, IDisposable
 
     Private ReadOnly _objects As List(Of ManagementObject)
 
@@ -34,6 +40,10 @@ Public Class ManagementObjectCollection
     Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
         Return _objects.GetEnumerator()
     End Function
+
+    ''' <summary>Holds nothing to release.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+    End Sub
 End Class
 
 ''' <summary>A Win32_Process object: its properties Name and ProcessId, its method GetOwner.</summary>

@@ -59,6 +59,20 @@ Public Class StartAndReadTests
     End Sub
 
     <Test>
+    Public Sub AnAxisPastTheDefaultListOfK2434GetsZero()
+        Dim f As FrmMain = Start(String.Join(vbLf,
+            "TYPE=TRACE_FIELD ID=TR1 F257=K2434/0 F258=1,1",
+            "TYPE=AUTO_CIRCLE ID=CIR1 F77=0",
+            "TYPE=DIMENSION_START_LOCATION ID=LOC1 FEAT1=CIR1",
+            "TYPE=DIMENSION_X_LOCATION NOMINAL=1 PLUS=0.1 MINUS=0.1 AXIS=X",
+            "TYPE=DIMENSION_Y_LOCATION NOMINAL=2 PLUS=0.1 MINUS=0.1 AXIS=Y",
+            "TYPE=DIMENSION_D_LOCATION NOMINAL=3 PLUS=0.1 MINUS=0.1 AXIS=D",
+            "TYPE=DIMENSION_END_LOCATION"))
+        CollectionAssert.IsEmpty(boxes.Messages)
+        CollectionAssert.AreEqual({"1", "1", "0"}, f.dgvDimensions.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("KField2434").Value))
+    End Sub
+
+    <Test>
     Public Sub EachGridHidesTheOtherKindsColumnsAndColumnsWithoutAValue()
         Dim f As FrmMain = Start(TestHost.Example())
         Assert.IsTrue(f.dgvContactFeatures.Columns("MOVE_TYPE").Visible)
@@ -90,6 +104,17 @@ Public Class StartAndReadTests
         Assert.IsTrue(refused(f.dgvDimensions, "UpperTol", "x"))
         Assert.IsFalse(refused(f.dgvDimensions, "LowerTol", "-0,1"))
         Assert.IsFalse(refused(f.dgvDimensions, "UpperTol", ""))
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Assert.IsFalse(refused(f.dgvContactFeatures, "F_THICKNESS", "2,5"))
+            Assert.AreEqual("", f.dgvContactFeatures.Rows(0).Cells("F_THICKNESS").ErrorText, "2,5 is 2.5 where the comma is the decimal separator")
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        f.dgvContactFeatures.Rows(1).Cells("F_THICKNESS").Value = ""
+        CollectionAssert.IsEmpty(boxes.Messages)
+        Assert.IsTrue(CBool(f.dgvContactFeatures.Rows(1).Cells("WasModified").Value), "an emptied thickness is a change")
     End Sub
 
     <Test>
@@ -105,6 +130,8 @@ Public Class StartAndReadTests
     <Test>
     Public Sub TheToolbarButtonsSwitchAndAreKeptInTheSettings()
         Dim f As FrmMain = Start(TestHost.Example())
+        Assert.IsFalse(f.ToolStripButtonDockToPCDEditWindow.Checked)
+        Assert.AreEqual(25, f.Top, "not docked: below the host window's top, not at the edit window")
         f.ToolStripButtonVisible.PerformClick()
         Assert.IsFalse(Global.My.MySettings.Default.bVisibleImport)
         Global.My.MySettings.Default.Reload()
@@ -119,6 +146,11 @@ Public Class StartAndReadTests
         f.Dispose()
         Global.My.MySettings.Default.Reload()
         Assert.IsTrue(Global.My.MySettings.Default.bDialogDocked)
+        form = Global.My.MyProject.Forms.FrmMain
+        Dim iHeightAtLoad As Integer
+        AddHandler form.Load, Sub() iHeightAtLoad = form.Height
+        form.Show()
+        Assert.AreEqual(700, iHeightAtLoad, "docked again at the start: as high as the edit window")
     End Sub
 
     <Test>
@@ -128,6 +160,8 @@ Public Class StartAndReadTests
         Assert.AreEqual("Kontakt", f.FeatureTypeTab.TabPages("AutoContactFeatures").Text)
         Assert.AreEqual("de", Global.My.MySettings.Default.sSelectedLanguage)
         Assert.AreEqual("Nennw", f.dgvLaserFeatures.Rows(0).Cells("THICKNESS_TYPE").Value, "the drop-down texts are translated too")
+        f.ToolStripMenuItem_Cn.PerformClick()
+        Assert.AreEqual("切换这个特征为LASER特征", f.smiUseToggleToLaserForThisFeatures.Text)
         f.ToolStripMenuItem_En.PerformClick()
         Assert.AreEqual("Contact", f.FeatureTypeTab.TabPages("AutoContactFeatures").Text)
         CollectionAssert.IsEmpty(boxes.Messages)

@@ -115,6 +115,9 @@ Public MustInherit Class ProgramTest
     Protected Function Start(ByVal sProgram As String, Optional ByVal sLanguage As String = "en") As FeatureEdit.FrmMain
         Global.My.MySettings.Default.Reset()
         Global.My.MySettings.Default.sSelectedLanguage = sLanguage
+        ' Under Mono, Reset keeps the saved values.
+        Global.My.MySettings.Default.bDialogDocked = False
+        Global.My.MySettings.Default.bVisibleImport = True
         host = New TestHost(sProgram)
         boxes = New MessageBoxWatcher
         Return Restart()

@@ -141,11 +141,13 @@ Public Class WriteTests
         d.Rows(0).Cells("LowerTol").Value = "-0.3"
         d.Rows(1).Cells("UpperTol").Value = "0.25"
         d.Rows(1).Cells("KField2006").Value = "1"
+        d.Rows(2).Cells("UpperTol").Value = "0,06"
         RightClick(d, "DimensionName", 0)
         Click(f.smiApplyChangesToAllDimensions)
         CollectionAssert.IsEmpty(boxes.Messages)
         StringAssert.Contains(" MINUS=0.3 ", Line("AXIS=X"))
         StringAssert.Contains(" PLUS=0.25 ", Line("AXIS=Y"))
+        StringAssert.Contains(" PLUS=0.06 ", Line("AXIS=D"), "a comma typed as the decimal separator")
         StringAssert.Contains(" F258=1,1,1 ", Line("ID=TR5 "))
         ' The distance was not edited: no trace command is put in front of it.
         Assert.AreEqual(1, Lines("F257=K2005 "))

@@ -655,6 +655,7 @@ Public Class StringRes
                     reader.AddResource("dgvPPFeaturesColumn.Spacer.ToolTipText", "间隙")
                     reader.AddResource("dgvPPFeaturesColumn.Indent.ToolTipText", "增量")
                     reader.AddResource("dgvPPFeaturesColumn.NomsMode.ToolTipText", "理论值类型")
+                    reader.AddResource("dgvPPFeaturesColumn.FlipSurfaceVector.ToolTipText", "翻转曲面矢量")
                     reader.AddResource("dgvPPFeaturesColumn.Movetype.None", "无")
                     reader.AddResource("dgvPPFeaturesColumn.Movetype.Before", "之前")
                     reader.AddResource("dgvPPFeaturesColumn.Movetype.After", "之后")
@@ -729,6 +730,9 @@ Public Class StringRes
                     reader.AddResource("smiApplyChangesToAllFeatures.Text", "写入所有特征")
                     reader.AddResource("smiApplyChangesToAllMarkedFeatures.Text", "写入所有选中的特征")
 
+                    reader.AddResource("smiUseThisFlipSurfaceVectorForAllFeatures.Text", "所有特征都使用这个翻转曲面矢量设置")
+                    reader.AddResource("smiUseThisFlipSurfaceVectorForAllMarkedFeatures.Text", "选中的特征都使用这个翻转曲面矢量设置")
+
                     reader.AddResource("smiUseThisThicknessForAllFeatures.Text", "所有特征都使用这个料厚")
                     reader.AddResource("smiSetThicknessOfThisFeatureToZero.Text", "重置料厚为 0")
                     reader.AddResource("smiUseThisThicknessForMarkedFeatures.Text", "搜索选中的特征都使用这个料厚")
@@ -776,6 +780,10 @@ Public Class StringRes
                     reader.AddResource("smiUseThisCOPNameForAllFeaturesOfThisType.Text", "所有这种类型的特征都使用这个COP ID")
                     reader.AddResource("smiUseThisCOPNameForAllMarkedFeatures.Text", "所有选中的特征都使用这个COP ID")
 
+                    reader.AddResource("smiUseToggleToLaserForThisFeatures.Text", "切换这个特征为LASER特征")
+                    reader.AddResource("smiUseToggleToLaserForAllFeatures.Text", "切换所有特征为LASER特征")
+                    reader.AddResource("smiUseToggleToLaserForAllFeaturesOfThisType.Text", "切换所有这种类型的特征为LASER特征")
+                    reader.AddResource("smiUseToggleToLaserForAllMarkedFeatures.Text", "切换所有选中的特征为LASER特征")
                     reader.AddResource("smiUseToggleToContactForThisFeatures.Text", "切换这个特征为CONTACT特征")
                     reader.AddResource("smiUseToggleToContactForAllFeatures.Text", "切换所有特征为CONTACT特征")
                     reader.AddResource("smiUseToggleToContactForAllFeaturesOfThisType.Text", "切换所有这种类型的特征为CONTACT特征")
