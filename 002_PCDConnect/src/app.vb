@@ -15,7 +15,7 @@ Imports PCDConnect.PCDConnectRessources
 ''' </summary>
 Public Class PCDConnect
 
-    Private Const ClaNa As String = "WilcoxAssociatesIncPC-DMISWndClass"
+    Private Const PCDWindowClassName As String = "WilcoxAssociatesIncPC-DMISWndClass"
 
     Private Declare Auto Function FindWindow Lib "user32" _
     (ByVal lpClassName As String, ByVal lpWindowName As String) As IntPtr
@@ -55,7 +55,6 @@ Public Class PCDConnect
                     ' Reading Handle opens the process and throws when this process may not open
                     ' it, for example one started by another user. The catch then leaves the
                     ' result False.
-                    Dim lPCDHandle As IntPtr = oPCD.Handle
                     System.Diagnostics.Trace.WriteLine("PCDProcess.Handle:" & oPCD.Handle.ToString)
                     System.Diagnostics.Trace.Flush()
                     IsPCDProcessAccessibleFromAutomation = True
@@ -88,7 +87,6 @@ Public Class PCDConnect
     Public Shared Function GetProcessOwner(ByVal sProcess As String) As String
         GetProcessOwner = Nothing
         Try
-            Dim sOwner As String
             Dim oMo As ManagementObject
 
             ' The process is looked up through WMI because GetOwner is a WMI method; Process does
@@ -108,13 +106,7 @@ Public Class PCDConnect
                     oMo.InvokeMethod("GetOwner", pArgs)
                     ' A process whose user slot stays Nothing is skipped.
                     If Not (pArgs(0) Is Nothing) Then
-                        Dim pUser As String = pArgs(0).ToString
-                        Dim pDomain As String
-                        If Not (pArgs(1) Is Nothing) Then pDomain = pArgs(1).ToString
-
-                        sOwner = pUser
-                        GetProcessOwner = sOwner
-
+                        GetProcessOwner = pArgs(0).ToString
                     End If
                 End If
             Next
