@@ -145,7 +145,7 @@ Partial Public Class FrmMain
                         ' CInt reads it back. Only types 602 and 603 get the extra SetNomsAx
                         ' entry.
                         Select Case CInt(Row.Cells("FeatureTypeID").Value)
-                            Case 602, 603
+                            Case OBTYPE.AUTO_VECTOR_POINT, OBTYPE.AUTO_SURFACE_POINT
                                 FindNomTypeCombocell.Items.AddRange(New String() {res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.NomsMode.FindNoms"), res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.NomsMode.Master"), res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.NomsMode.Nominals"), res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.NomsMode.Vector"), res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.NomsMode.SetNomsAx")})
                             Case Else
                                 FindNomTypeCombocell.Items.AddRange(New String() {res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.NomsMode.FindNoms"), res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.NomsMode.Master"), res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.NomsMode.Nominals"), res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.NomsMode.Vector")})

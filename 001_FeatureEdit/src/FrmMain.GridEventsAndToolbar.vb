@@ -393,7 +393,7 @@ Partial Public Class FrmMain
         End Try
     End Sub
     ''' <summary>
-    ''' Turns every selected contact feature into the feature type 612, looking each command up by
+    ''' Turns every selected contact feature into an AUTO_CIRCLE, looking each command up by
     ''' the name in its row.
     ''' </summary>
     Private Sub CircleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CircleToolStripMenuItem.Click
@@ -404,10 +404,10 @@ Partial Public Class FrmMain
                 Dim sFeatureName As String = dgvContactFeatures.Rows(row.Index).Cells("FeatureName").Value.ToString
 
                 cmd = cmds.Item(sFeatureName)
-                cmd.Type = CType(612, OBTYPE)
+                cmd.Type = OBTYPE.AUTO_CIRCLE
                 FeatCmd = cmd.FeatureCommand
                 ' Toggle 1 receives the same type value that was just set on the command.
-                cmd.SetToggleString(1, CType(303, ENUM_FIELD_TYPES), 612)
+                cmd.SetToggleString(1, CType(303, ENUM_FIELD_TYPES), OBTYPE.AUTO_CIRCLE)
                 Try
                     ' AppActivate throws when no window titled "Auto Element" exists. The empty
                     ' Catch then leaves TabletDetected as it was. When the window is found, Alt+F4

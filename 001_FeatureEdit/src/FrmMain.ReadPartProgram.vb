@@ -248,8 +248,8 @@ Partial Public Class FrmMain
                 Dim bIsLaserFeature As Boolean = False
 
                 If cmd.IsTraceField = True Then
-                    Dim sFullName As String = cmd.GetText(CType(257, ENUM_FIELD_TYPES), 0)
-                    Dim sText0 As String = cmd.GetText(CType(258, ENUM_FIELD_TYPES), 0)
+                    Dim sFullName As String = cmd.GetText(ENUM_FIELD_TYPES.TRACE_NAME, 0)
+                    Dim sText0 As String = cmd.GetText(ENUM_FIELD_TYPES.TRACE_VALUE, 0)
 
                     Dim tmp() As String
                     Dim tmp2() As String
@@ -345,7 +345,7 @@ Partial Public Class FrmMain
                 ' to the same length, keeping both arrays parallel. The new last slot gets the
                 ' command ID and the number of auto features counted so far, before the counters
                 ' below move.
-                If cmd.Type = 2001 Then
+                If cmd.Type = OBTYPE.ALIGNMENT Then
                     'append the shared origin of the PP to the COP arrays
                     If i_sCOP Is Nothing Then
                     Else
@@ -358,17 +358,17 @@ Partial Public Class FrmMain
 
                 ' These command types are laser features. A command that is also a DCC feature
                 ' counts only as contact, because the contact branch below is tested first.
-                If cmd.Type = 270 Or
-                   cmd.Type = 271 Or
-                   cmd.Type = 274 Or
-                   cmd.Type = 272 Or
-                   cmd.Type = 273 Or
-                   cmd.Type = 275 Or
-                   cmd.Type = 276 Or
-                   cmd.Type = 278 Or
-                   cmd.Type = 280 Or
-                   cmd.Type = 281 Or
-                   cmd.Type = 279 Then
+                If cmd.Type = OBTYPE.LASER_VECTOR_POINT Or
+                   cmd.Type = OBTYPE.LASER_SURFACE_POINT Or
+                   cmd.Type = OBTYPE.LASER_ROUND_SLOT Or
+                   cmd.Type = OBTYPE.LASER_EDGE_POINT Or
+                   cmd.Type = OBTYPE.LASER_CIRCLE Or
+                   cmd.Type = OBTYPE.LASER_SQUARE_SLOT Or
+                   cmd.Type = OBTYPE.LASER_NOTCH_SLOT Or
+                   cmd.Type = OBTYPE.LASER_POLYGON Or
+                   cmd.Type = OBTYPE.LASER_SPHERE Or
+                   cmd.Type = OBTYPE.LASER_PLANE Or
+                   cmd.Type = OBTYPE.LASER_CYLINDER Then
 
                     'set the flag to true so the page for laser features can be added
                     bIsLaserFeature = True
@@ -437,12 +437,21 @@ Partial Public Class FrmMain
 
                 iCommandType = cmd.Type
                 Select Case iCommandType
-                    ' Commands of these types are dimensions. A type listed twice matches the same
-                    ' as once. The dimension tab is added on the first match, and idx passes the
-                    ' 1-based command position.
-                    Case 1109, 1107, 1108, 1106, 1007, 1112, 1117, 1101, 1114, 1111, 1116, 1005, 1001, 1102, 1018, 1017, 182, 1113, 1012, 1010, 1104, 1013,
-                         1103, 1009, 1105, 1118, 1105, 1006, 1101, 1019, 1016, 1014, 1110, 1015, 1000, 1100, 1020, 1115, 1008, 1110, 1214, 1215, 1215, 1216,
-                         1205, 1206, 1209, 1201, 1217, 1201, 1217, 1210, 1212, 1208, 1207, 1218, 1200, 1219, 1211, 1213, 1202, 1203, 1204, 1011, 1002, 1003, 1004
+                    ' Commands of these types are dimensions. The dimension tab is added on the
+                    ' first match, and idx passes the 1-based command position.
+                    Case OBTYPE.DIMENSION_PROFILE, OBTYPE.DIMENSION_CONICITY, OBTYPE.DIMENSION_SPHERICITY, OBTYPE.DIMENSION_CYLINDRICITY,
+                         OBTYPE.DIMENSION_A_LOCATION, OBTYPE.DIMENSION_ANGULARITY, 1117, OBTYPE.DIMENSION_TRUE_X_LOCATION,
+                         OBTYPE.DIMENSION_COAXIALITY, OBTYPE.DIMENSION_PERPENDICULARITY, OBTYPE.DIMENSION_RUNOUT, OBTYPE.DIMENSION_D_LOCATION,
+                         OBTYPE.DIMENSION_END_LOCATION, OBTYPE.DIMENSION_TRUE_END_POSITION, 1018, OBTYPE.DIMENSION_H_LOCATION, 182,
+                         OBTYPE.DIMENSION_CONCENTRICITY, OBTYPE.DIMENSION_PA_LOCATION, OBTYPE.DIMENSION_L_LOCATION, OBTYPE.DIMENSION_FLATNESS,
+                         OBTYPE.DIMENSION_PD_LOCATION, OBTYPE.DIMENSION_STRAIGHTNESS, OBTYPE.DIMENSION_V_LOCATION, OBTYPE.DIMENSION_ROUNDNESS, 1118,
+                         OBTYPE.DIMENSION_R_LOCATION, 1019, OBTYPE.DIMENSION_S_LOCATION, OBTYPE.DIMENSION_RS_LOCATION, OBTYPE.DIMENSION_PARALLELISM,
+                         OBTYPE.DIMENSION_RT_LOCATION, OBTYPE.DIMENSION_START_LOCATION, OBTYPE.DIMENSION_TRUE_START_POSITION, 1020,
+                         OBTYPE.DIMENSION_SYMMETRY, OBTYPE.DIMENSION_T_LOCATION, 1214, 1215, 1216, OBTYPE.DIMENSION_FORMAT,
+                         OBTYPE.DIMENSION_INFORMATION, 1209, OBTYPE.DIMENSION_3D_DISTANCE, 1217, 1210, 1212, 1208, 1207, 1218,
+                         OBTYPE.DIMENSION_2D_DISTANCE, 1219, 1211, 1213, OBTYPE.DIMENSION_2D_ANGLE, OBTYPE.DIMENSION_3D_ANGLE,
+                         OBTYPE.DIMENSION_KEYIN, OBTYPE.DIMENSION_PR_LOCATION, OBTYPE.DIMENSION_X_LOCATION, OBTYPE.DIMENSION_Y_LOCATION,
+                         OBTYPE.DIMENSION_Z_LOCATION
                         iDimensionCount += 1
                         If iDimensionCount = 1 Then
                             AddNewTabPageForDimensions()

@@ -72,14 +72,14 @@ Partial Public Class FrmMain
                     ' it places the new trace command directly in front of the dimension.
                     cmd.Prev()
                     cmds.InsertionPointAfter(cmd)
-                    cmd = cmds.Add(CType(191, OBTYPE), True)
+                    cmd = cmds.Add(OBTYPE.TRACE_FIELD, True)
 
                     ' The new command is set to the slave arm only when the earlier command was on
                     ' the slave arm. Otherwise it always goes to the master arm.
                     If SlaveArmStatus Then cmd.SetSlaveArm() Else cmd.SetMasterArm()
 
-                    cmd.PutText("K2005", CType(257, ENUM_FIELD_TYPES), 0)
-                    cmd.PutText(SelectedDimension.KField2005Value, CType(258, ENUM_FIELD_TYPES), 0)
+                    cmd.PutText("K2005", ENUM_FIELD_TYPES.TRACE_NAME, 0)
+                    cmd.PutText(SelectedDimension.KField2005Value, ENUM_FIELD_TYPES.TRACE_VALUE, 0)
                     cmd.PutText("255", CType(473, ENUM_FIELD_TYPES), 0)
                     cmd.PutText("0", CType(256, ENUM_FIELD_TYPES), 0)
 
@@ -102,7 +102,7 @@ Partial Public Class FrmMain
                     ' the value text is rewritten.
                     cmd = cmds.FindByUniqueID(SelectedDimension.K2005Uid.Hi, SelectedDimension.K2005Uid.Lo)
                     ' Update the value of the KField2005 based on definitions in PCD.
-                    cmd.PutText(SelectedDimension.KField2005Value, CType(258, ENUM_FIELD_TYPES), 0)
+                    cmd.PutText(SelectedDimension.KField2005Value, ENUM_FIELD_TYPES.TRACE_VALUE, 0)
                     cmd.PutText("0", CType(256, ENUM_FIELD_TYPES), 0)
                 End If
             End If
@@ -119,12 +119,12 @@ Partial Public Class FrmMain
                     cmd = cmds.FindByUniqueID(SelectedDimension.UIDStartDimensionCmd.Hi, SelectedDimension.UIDStartDimensionCmd.Lo)
                     cmd.Prev()
                     cmds.InsertionPointAfter(cmd)
-                    cmd = cmds.Add(CType(191, OBTYPE), True)
+                    cmd = cmds.Add(OBTYPE.TRACE_FIELD, True)
 
                     If SlaveArmStatus Then cmd.SetSlaveArm() Else cmd.SetMasterArm()
 
-                    cmd.PutText("K2006", CType(257, ENUM_FIELD_TYPES), 0)
-                    cmd.PutText(SelectedDimension.KField2006Value, CType(258, ENUM_FIELD_TYPES), 0)
+                    cmd.PutText("K2006", ENUM_FIELD_TYPES.TRACE_NAME, 0)
+                    cmd.PutText(SelectedDimension.KField2006Value, ENUM_FIELD_TYPES.TRACE_VALUE, 0)
                     cmd.PutText("255", CType(473, ENUM_FIELD_TYPES), 0)
                     cmd.PutText("0", CType(256, ENUM_FIELD_TYPES), 0)
 
@@ -142,7 +142,7 @@ Partial Public Class FrmMain
                 Else
                     cmd = cmds.FindByUniqueID(SelectedDimension.K2006Uid.Hi, SelectedDimension.K2006Uid.Lo)
                     ' Update the value of the KField2006 based on definitions in PCD.
-                    cmd.PutText(SelectedDimension.KField2006Value, CType(258, ENUM_FIELD_TYPES), 0)
+                    cmd.PutText(SelectedDimension.KField2006Value, ENUM_FIELD_TYPES.TRACE_VALUE, 0)
                     cmd.PutText("0", CType(256, ENUM_FIELD_TYPES), 0)
                 End If
             End If
@@ -159,12 +159,12 @@ Partial Public Class FrmMain
                     cmd = cmds.FindByUniqueID(SelectedDimension.UIDStartDimensionCmd.Hi, SelectedDimension.UIDStartDimensionCmd.Lo)
                     cmd.Prev()
                     cmds.InsertionPointAfter(cmd)
-                    cmd = cmds.Add(CType(191, OBTYPE), True)
+                    cmd = cmds.Add(OBTYPE.TRACE_FIELD, True)
 
                     If SlaveArmStatus Then cmd.SetSlaveArm() Else cmd.SetMasterArm()
 
-                    cmd.PutText("K2434", CType(257, ENUM_FIELD_TYPES), 0)
-                    cmd.PutText(SelectedDimension.KField2434Value, CType(258, ENUM_FIELD_TYPES), 0)
+                    cmd.PutText("K2434", ENUM_FIELD_TYPES.TRACE_NAME, 0)
+                    cmd.PutText(SelectedDimension.KField2434Value, ENUM_FIELD_TYPES.TRACE_VALUE, 0)
                     cmd.PutText("255", CType(473, ENUM_FIELD_TYPES), 0)
                     cmd.PutText("0", CType(256, ENUM_FIELD_TYPES), 0)
 
@@ -182,7 +182,7 @@ Partial Public Class FrmMain
                 Else
                     cmd = cmds.FindByUniqueID(SelectedDimension.K2434Uid.Hi, SelectedDimension.K2434Uid.Lo)
                     ' Update the value of the KField2434 based on definitions in PCD.
-                    cmd.PutText(SelectedDimension.KField2434Value, CType(258, ENUM_FIELD_TYPES), 0)
+                    cmd.PutText(SelectedDimension.KField2434Value, ENUM_FIELD_TYPES.TRACE_VALUE, 0)
                     cmd.PutText("0", CType(256, ENUM_FIELD_TYPES), 0)
                 End If
             End If

@@ -172,7 +172,7 @@ Partial Public Class FrmMain
                     'pixel mode toggle
                     If curDGV.Rows(iRowIndex).Cells("LASER_PIXEL_TOGGLE").ReadOnly = False Then
                         Dim sValue As String = curDGV.Rows(iRowIndex).Cells("LASER_PIXEL_TOGGLE").Value.ToString()
-                        If cmd.PutText(sValue, CType(605, ENUM_FIELD_TYPES), 0) Then
+                        If cmd.PutText(sValue, ENUM_FIELD_TYPES.LASER_PIXEL_TOGGLE, 0) Then
                             Trace.WriteLine("sValue: ", sValue)
                         End If
                     End If
@@ -216,19 +216,19 @@ Partial Public Class FrmMain
             'bf math type
             If curDGV.Rows(iRowIndex).Cells("BF_MATH_TYPE").ReadOnly = False Then
                 Dim s As String = curDGV.Rows(iRowIndex).Cells("BF_MATH_TYPE").Value.ToString()
-                cmd.PutText(s, CType(51, ENUM_FIELD_TYPES), 0)
+                cmd.PutText(s, ENUM_FIELD_TYPES.BF_MATH_TYPE, 0)
             End If
 
             'sensitivity mode
             If curDGV.Rows(iRowIndex).Cells("SENSITIVITY_MODE").ReadOnly = False Then
                 Dim s As String = curDGV.Rows(iRowIndex).Cells("SENSITIVITY_MODE").Value.ToString()
-                cmd.PutText(s, CType(865, ENUM_FIELD_TYPES), 0)
+                cmd.PutText(s, ENUM_FIELD_TYPES.SENSITIVITY_MODE, 0)
             End If
 
             'scan mode
             If curDGV.Rows(iRowIndex).Cells("SCAN_MODE").ReadOnly = False Then
                 Dim s As String = curDGV.Rows(iRowIndex).Cells("SCAN_MODE").Value.ToString()
-                cmd.PutText(s, CType(855, ENUM_FIELD_TYPES), 0)
+                cmd.PutText(s, ENUM_FIELD_TYPES.SCAN_MODE, 0)
             End If
 
             'reduction filter toggle
@@ -246,13 +246,13 @@ Partial Public Class FrmMain
             'REDUCTION_FILTER_PERCENTAGE
             If curDGV.Rows(iRowIndex).Cells("REDUCTION_FILTER_PERCENTAGE").ReadOnly = False Then
                 Dim s As String = curDGV.Rows(iRowIndex).Cells("REDUCTION_FILTER_PERCENTAGE").Value.ToString()
-                cmd.PutText(s, CType(913, ENUM_FIELD_TYPES), 0)
+                cmd.PutText(s, ENUM_FIELD_TYPES.REDUCTION_FILTER_PERCENTAGE, 0)
             End If
 
             'filter lines toggle
             If curDGV.Rows(iRowIndex).Cells("FILTER_LINES_TOGGLE").ReadOnly = False Then
                 Dim s As String = curDGV.Rows(iRowIndex).Cells("FILTER_LINES_TOGGLE").Value.ToString()
-                cmd.PutText(s, CType(857, ENUM_FIELD_TYPES), 0)
+                cmd.PutText(s, ENUM_FIELD_TYPES.FILTER_LINES_TOGGLE, 0)
             End If
 
             'laser frequency
