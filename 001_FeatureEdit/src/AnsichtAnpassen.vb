@@ -357,7 +357,6 @@ Public Class AnsichtAnpassen
                             ' The moved column takes over the DisplayIndex of the item now above
                             ' it, e.g. 5 stays 5 for the moved column. The grid shifts that
                             ' neighbour aside.
-                            Dim NextHigherIndex = DirectCast(.Items(.SelectedIndex), DataGridViewColumn)
                             Dim NextLowerIndex = DirectCast(.Items(.SelectedIndex - 1), DataGridViewColumn)
                             Dim iTempIndex = FrmMain.dgvDimensions.Columns(NextLowerIndex.Name).DisplayIndex
                             FrmMain.dgvDimensions.Columns(ItemToMove.Name).DisplayIndex = iTempIndex

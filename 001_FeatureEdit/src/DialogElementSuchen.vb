@@ -87,7 +87,6 @@ Public Class DialogElementSuchen
     End Sub
     Private Sub DialogElementSuchen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
-            Dim frm As DialogElementSuchen = sender
             Dim SearchColText As String = Nothing
             If curSelectedColumn Is Nothing Then
                 SearchColText = "Name"

@@ -16,11 +16,11 @@ Partial Public Class FrmMain
         ' GenericExeptionMessage and ends the click without zooming.
         Try
             ' Dimensions are not supported yet
-            Dim ist As String = FeatureTypeTab.SelectedTab.Name
+            Dim sTabName As String = FeatureTypeTab.SelectedTab.Name
 
             ' Cases match the tab page Name, so renaming a tab page in the designer makes the
             ' click do nothing.
-            Select Case ist
+            Select Case sTabName
                 Case "AutoContactFeatures"
 
                     ' Exactly one selected row is required; with none or several, the button is
@@ -63,9 +63,9 @@ Partial Public Class FrmMain
                     End If
 
                     Dim r As DataGridViewRow = dgvLaserFeatures.SelectedRows(0)
-                    Dim cElementName As String = dgvLaserFeatures.Rows(r.Index).Cells("FeatureName").Value.ToString
+                    Dim sElementName As String = dgvLaserFeatures.Rows(r.Index).Cells("FeatureName").Value.ToString
 
-                    cmd = cmds.Item(cElementName)
+                    cmd = cmds.Item(sElementName)
                     If cmd IsNot Nothing Then
                         cadMod = pp.CadModel
                         ' cadMod Is defined As global variable
@@ -145,8 +145,8 @@ Partial Public Class FrmMain
             If tc IsNot Nothing Then
                 Dim tp As TabPage = tc.SelectedTab
                 If tp IsNot Nothing Then
-                    Dim ist As String = tp.Name
-                    Select Case ist
+                    Dim sTabName As String = tp.Name
+                    Select Case sTabName
                         Case "Dimensions"
                             ' DImensions werden noch nicht unterstützt
                             ToolStripButton_AutoScaleSelectedFeature.Enabled = False

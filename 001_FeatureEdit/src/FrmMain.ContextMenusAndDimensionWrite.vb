@@ -78,13 +78,13 @@ Partial Public Class FrmMain
             cmsSampleHitsCells.Items.Add(smiUseThisSampleHitsForAllMarkedFeatures)
             cmsSampleHitsCells.Items.Add(smiUseThisSampleHitsForAllFeaturesOfThisType)
 
-            cmdSpacerCells.Items.Add(smiUseThisSpacerForAllFeatures)
-            cmdSpacerCells.Items.Add(smiUseThisSpacerForAllFeaturesOfThisType)
-            cmdSpacerCells.Items.Add(smiUseThisSpacerForAllMarkedFeatures)
+            cmsSpacerCells.Items.Add(smiUseThisSpacerForAllFeatures)
+            cmsSpacerCells.Items.Add(smiUseThisSpacerForAllFeaturesOfThisType)
+            cmsSpacerCells.Items.Add(smiUseThisSpacerForAllMarkedFeatures)
 
-            cmdIndent1Cells.Items.Add(smiUseThisIndent1ForAllFeatures)
-            cmdIndent1Cells.Items.Add(smiUseThisIndent1ForAllFeaturesOfThisType)
-            cmdIndent1Cells.Items.Add(smiUseThisIndent1ForAllMarkedFeatures)
+            cmsIndent1Cells.Items.Add(smiUseThisIndent1ForAllFeatures)
+            cmsIndent1Cells.Items.Add(smiUseThisIndent1ForAllFeaturesOfThisType)
+            cmsIndent1Cells.Items.Add(smiUseThisIndent1ForAllMarkedFeatures)
 
             cmsNomsModeCells.Items.Add(smiUseThisNomsModeForAllFeatures)
             cmsNomsModeCells.Items.Add(smiUseThisNomsModeForAllFeaturesOfThisType)
@@ -149,9 +149,9 @@ Partial Public Class FrmMain
                     Case "PERM_HITS"
                         column.ContextMenuStrip = cmsSampleHitsCells
                     Case "F_SPACER"
-                        column.ContextMenuStrip = cmdSpacerCells
+                        column.ContextMenuStrip = cmsSpacerCells
                     Case "F_INDENT"
-                        column.ContextMenuStrip = cmdIndent1Cells
+                        column.ContextMenuStrip = cmsIndent1Cells
                     Case "FIND_NOMS_TYPE"
                         column.ContextMenuStrip = cmsNomsModeCells
                     Case "SENSITIVITY_MODE"
@@ -230,8 +230,8 @@ Partial Public Class FrmMain
             smiCustomizeCurrentView.Image = My.Resources.AnsichtAnpassen
             cmsColumnHeaderCells.Items.Add(smiCustomizeCurrentView)
 
-            smiSearchForKKield.Image = My.Resources.Suchen
-            cmsKFieldHeaderCells.Items.Add(smiSearchForKKield)
+            smiSearchForKField.Image = My.Resources.Suchen
+            cmsKFieldHeaderCells.Items.Add(smiSearchForKField)
             cmsKFieldHeaderCells.Items.Add(New ToolStripSeparator)
             smiCustomizeCurrentViewOnKField.Image = My.Resources.AnsichtAnpassen
             cmsKFieldHeaderCells.Items.Add(smiCustomizeCurrentViewOnKField)
@@ -250,9 +250,9 @@ Partial Public Class FrmMain
             cmsUppTolCells.AutoSize = True
             cmsLowTolCells.AutoSize = True
 
-            cmsDimensonNameCells.Items.Add(smiApplyChangesToThisSingleDimension)
-            cmsDimensonNameCells.Items.Add(smiApplyChangesToAllDimensions)
-            cmsDimensonNameCells.Items.Add(smiApplyChangesToAllMarkedDimensions)
+            cmsDimensionNameCells.Items.Add(smiApplyChangesToThisSingleDimension)
+            cmsDimensionNameCells.Items.Add(smiApplyChangesToAllDimensions)
+            cmsDimensionNameCells.Items.Add(smiApplyChangesToAllMarkedDimensions)
 
             cmsUppTolCells.Items.Add(smiUseThisUppTolForAllDimensionAxis)
             cmsUppTolCells.Items.Add(smiUseThisUppTolForAllDimensionAxisOfThisType)
@@ -268,9 +268,9 @@ Partial Public Class FrmMain
 
             ' The trace command entries are offered only when at least one default K-field is set.
             If myKFields.sDefaultKField2005 IsNot Nothing Or myKFields.sDefaultKField2006 IsNot Nothing Or myKFields.sDefaultKField2434 IsNot Nothing Then
-                cmsDimensonNameCells.Items.Add(New ToolStripSeparator)
-                cmsDimensonNameCells.Items.Add(smiWriteExplicitTraceCommandsForThisDimensionCommand)
-                cmsDimensonNameCells.Items.Add(smiWriteExplicitTraceCommandsForEachDimensionCommand)
+                cmsDimensionNameCells.Items.Add(New ToolStripSeparator)
+                cmsDimensionNameCells.Items.Add(smiWriteExplicitTraceCommandsForThisDimensionCommand)
+                cmsDimensionNameCells.Items.Add(smiWriteExplicitTraceCommandsForEachDimensionCommand)
             End If
 
 
@@ -284,7 +284,7 @@ Partial Public Class FrmMain
                     ' strip when the header is clicked, so headers and data cells get different
                     ' menus.
                     colHeaderCell.ContextMenuStrip = cmsColumnHeaderCells ' The column has two types context menus depending on the selectedTab
-                    column.ContextMenuStrip = cmsDimensonNameCells
+                    column.ContextMenuStrip = cmsDimensionNameCells
 
                 Case "UpperTol"
                     colHeaderCell.ContextMenuStrip = cmsColumnHeaderCells ' The column has two types context menus depending on the selectedTab
@@ -361,7 +361,6 @@ Partial Public Class FrmMain
 
     Private Sub WriteASingleDimensionToThePP(ByVal iRowIndex As Integer)
 
-        Dim curLanguage As String = My.Settings.sSelectedLanguage
 
         Try
 
@@ -371,18 +370,18 @@ Partial Public Class FrmMain
             If Not CBool(dgvDimensions.Rows(iRowIndex).Cells("WasModified").Value) And Not CBool(dgvDimensions.Rows(iRowIndex).Cells("WasKFieldModified").Value) Then Exit Sub
 
             Dim curDimension As PCDLRN.DimensionCmd
-            Dim MyObjectItem As oDimensionAxis
+            Dim curDimensionAxis As oDimensionAxis
 
             ' The grid row index is also used as the index into myDimensionAxis, so the grid rows
             ' must stay in the same order as that collection. Sorting or filtering the grid
             ' without also reordering the collection would write values to the wrong dimension.
-            MyObjectItem = myDimensionAxis.Item(iRowIndex)
+            curDimensionAxis = myDimensionAxis.Item(iRowIndex)
 
             cmd = myDimensionAxis.Item(iRowIndex).PCDCmd
 
             ' The command is looked up again by its unique ID through cmds, and this result
             ' replaces the one read from the collection just above.
-            cmd = cmds.FindByUniqueID(MyObjectItem.UID.Hi, MyObjectItem.UID.Lo)
+            cmd = cmds.FindByUniqueID(curDimensionAxis.UID.Hi, curDimensionAxis.UID.Lo)
             curDimension = cmd.DimensionCommand
 
             ' Read-only tolerance cells are skipped, so only tolerances that are editable for this
@@ -390,20 +389,20 @@ Partial Public Class FrmMain
             ' the same way on every system. Text that is not numeric throws. The exception then
             ' stops the write for this row, and WasModified stays True.
             If Not dgvDimensions.Rows(iRowIndex).Cells("UpperTol").ReadOnly Then
-                Dim dGoal1 As Double
-                dGoal1 = Double.Parse(CStr(dgvDimensions.Rows(iRowIndex).Cells("UpperTol").Value).Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
-                curDimension.Plus = dGoal1
+                Dim dPlus As Double
+                dPlus = Double.Parse(CStr(dgvDimensions.Rows(iRowIndex).Cells("UpperTol").Value).Replace(",", "."), Globalization.CultureInfo.InvariantCulture)
+                curDimension.Plus = dPlus
 
             End If
             ' If this conversion throws, Plus has already been written above. In that case the
             ' dimension keeps the new upper tolerance and the old lower one.
             If Not dgvDimensions.Rows(iRowIndex).Cells("LowerTol").ReadOnly Then
-                Dim dGoal2 As Double
+                Dim dMinus As Double
                 ' The grid shows the lower tolerance with the opposite sign to the Minus property,
                 ' so it is negated before writing. For example, a cell value of -0.05 is written
                 ' as Minus = 0.05.
-                dGoal2 = Double.Parse(CStr(dgvDimensions.Rows(iRowIndex).Cells("LowerTol").Value).Replace(",", "."), Globalization.CultureInfo.InvariantCulture) * -1
-                curDimension.Minus = dGoal2
+                dMinus = Double.Parse(CStr(dgvDimensions.Rows(iRowIndex).Cells("LowerTol").Value).Replace(",", "."), Globalization.CultureInfo.InvariantCulture) * -1
+                curDimension.Minus = dMinus
             End If
 
 

@@ -471,7 +471,7 @@ Partial Public Class FrmMain
 
             'Get the Language Number for the Description
 
-            Dim locCMD1078 As PCDLRN.Variable = locCmd.SolveExpression("GetSetting(""LangStr(XAXIS)"")")
+            locCmd.SolveExpression("GetSetting(""LangStr(XAXIS)"")")
 
             'Get the KField2005 Setting
 
@@ -481,7 +481,7 @@ Partial Public Class FrmMain
                 ' the new axis object holds it.
                 If .sKField2005CurrentCommand Is Nothing Then
                     If .sDefaultKField2005 IsNot Nothing Then
-                        Dim arrKField2005() As String = .sDefaultKField2005.Split(CChar(","))
+                        Dim arrKField2005() As String = .sDefaultKField2005.Split(","c)
                         If PartCounter <= arrKField2005.Length Then
                             curDimensionAxis.KField2005Value = arrKField2005(PartCounter - 1)
                         Else
@@ -497,7 +497,7 @@ Partial Public Class FrmMain
                     If PartCounter <= myKFields.ArrKField2005.Length Then
                         curDimensionAxis.KField2005Value = myKFields.ArrKField2005(PartCounter - 1)
                     Else
-                        Dim arrKField2005() As String = If(.sDefaultKField2005, "").Split(CChar(","))
+                        Dim arrKField2005() As String = If(.sDefaultKField2005, "").Split(","c)
                         If PartCounter <= arrKField2005.Length Then
                             curDimensionAxis.KField2005Value = arrKField2005(PartCounter - 1)
                         Else
@@ -515,7 +515,7 @@ Partial Public Class FrmMain
 
                 If .sKField2006CurrentCommand Is Nothing Then
                     If .sDefaultKField2006 IsNot Nothing Then
-                        Dim arrKField2006() As String = .sDefaultKField2006.Split(CChar(","))
+                        Dim arrKField2006() As String = .sDefaultKField2006.Split(","c)
                         If PartCounter <= arrKField2006.Length Then
                             curDimensionAxis.KField2006Value = arrKField2006(PartCounter - 1)
                         Else
@@ -531,7 +531,7 @@ Partial Public Class FrmMain
                     If PartCounter <= myKFields.ArrKField2006.Length Then
                         curDimensionAxis.KField2006Value = myKFields.ArrKField2006(PartCounter - 1)
                     Else
-                        Dim arrKField2006() As String = If(.sDefaultKField2006, "").Split(CChar(","))
+                        Dim arrKField2006() As String = If(.sDefaultKField2006, "").Split(","c)
                         If PartCounter <= arrKField2006.Length Then
                             curDimensionAxis.KField2006Value = arrKField2006(PartCounter - 1)
                         Else
@@ -546,7 +546,7 @@ Partial Public Class FrmMain
 
                 If .sKField2434CurrentCommand Is Nothing Then
                     If .sDefaultKField2434 IsNot Nothing Then
-                        Dim arrKField2434() As String = .sDefaultKField2434.Split(CChar(","))
+                        Dim arrKField2434() As String = .sDefaultKField2434.Split(","c)
                         If PartCounter <= arrKField2434.Length Then
                             curDimensionAxis.KField2434Value = arrKField2434(PartCounter - 1)
                         Else
@@ -564,7 +564,7 @@ Partial Public Class FrmMain
                     If PartCounter <= myKFields.ArrKField2434.Length Then
                         curDimensionAxis.KField2434Value = myKFields.ArrKField2434(PartCounter - 1)
                     Else
-                        Dim arrKField2434() As String = If(.sDefaultKField2434, "").Split(CChar(","))
+                        Dim arrKField2434() As String = If(.sDefaultKField2434, "").Split(","c)
                         If PartCounter <= arrKField2434.Length Then
                             curDimensionAxis.KField2434Value = arrKField2434(PartCounter - 1)
                         Else

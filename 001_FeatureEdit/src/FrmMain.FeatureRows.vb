@@ -117,21 +117,21 @@ Partial Public Class FrmMain
                 Case "dgvContactFeatures"
                     'THICKNESS_TYPE (Nominals) (Master)
                     Dim Thickness_TypeCelIndex As Integer = 0
-                    Dim THICKNESS_TYPE_COMBOCELL As New DataGridViewComboBoxCell
+                    Dim Thickness_TypeCombocell As DataGridViewComboBoxCell
                     ' The implicit conversion needs the column to be a combo box column. Any other
                     ' cell type throws, and that is reported by the Catch at the end.
-                    THICKNESS_TYPE_COMBOCELL = Row.Cells("THICKNESS_TYPE") 'Thickness_Type
-                    If Not THICKNESS_TYPE_COMBOCELL Is Nothing And THICKNESS_TYPE_COMBOCELL.ReadOnly = False Then
+                    Thickness_TypeCombocell = Row.Cells("THICKNESS_TYPE") 'Thickness_Type
+                    If Not Thickness_TypeCombocell Is Nothing And Thickness_TypeCombocell.ReadOnly = False Then
                         ' The selected index is taken before Items.Clear, because clearing drops
                         ' the old texts. After the refill, the same index picks the same choice in
                         ' the new language. This holds only while the AddRange order below stays
                         ' the same for every language.
-                        If THICKNESS_TYPE_COMBOCELL.Items.Count <> 0 Then Thickness_TypeCelIndex = THICKNESS_TYPE_COMBOCELL.Items.IndexOf(Row.Cells("THICKNESS_TYPE").Value)
-                        THICKNESS_TYPE_COMBOCELL.Items.Clear()
-                        THICKNESS_TYPE_COMBOCELL.Items.AddRange(New String() {res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.Thickness.Theo"), res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.Thickness.Actl"), res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.Thickness.None")})
+                        If Thickness_TypeCombocell.Items.Count <> 0 Then Thickness_TypeCelIndex = Thickness_TypeCombocell.Items.IndexOf(Row.Cells("THICKNESS_TYPE").Value)
+                        Thickness_TypeCombocell.Items.Clear()
+                        Thickness_TypeCombocell.Items.AddRange(New String() {res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.Thickness.Theo"), res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.Thickness.Actl"), res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.Thickness.None")})
                         ' The cell value is rewritten only on a language switch. Otherwise it
                         ' keeps the text taken from the feature.
-                        If bUserSelectedOtherLanguage Then Row.Cells("THICKNESS_TYPE").Value = THICKNESS_TYPE_COMBOCELL.Items.Item(Thickness_TypeCelIndex).ToString
+                        If bUserSelectedOtherLanguage Then Row.Cells("THICKNESS_TYPE").Value = Thickness_TypeCombocell.Items.Item(Thickness_TypeCelIndex).ToString
                     End If
                     'FIND_NOMS_TYPE
                     Dim Find_Nom_TypeCellIndex As Integer = 0
@@ -210,9 +210,9 @@ Partial Public Class FrmMain
                     'da dort sowieo schon in Get ToggleStrings eine aufbereitung erfolgt
                     If Not curAutoFeature Is Nothing Then
                         'LASER_FILTER_TOGGLE
-                        Dim DataCell As DataGridViewComboBoxCell
-                        DataCell = Row.Cells("LASER_FILTER_TOGGLE")
-                        If Not DataCell Is Nothing And DataCell.ReadOnly = False Then
+                        Dim FilterDataCell As DataGridViewComboBoxCell
+                        FilterDataCell = Row.Cells("LASER_FILTER_TOGGLE")
+                        If Not FilterDataCell Is Nothing And FilterDataCell.ReadOnly = False Then
                             Dim sToggles() As String
                             ' The drop-down texts come from the part program command, not from the
                             ' resource files, so they follow the command's language.
@@ -220,11 +220,11 @@ Partial Public Class FrmMain
                             ' The toggle string holds the choices separated by "|". Each piece
                             ' becomes one drop-down item, in the order the command returns them.
                             sToggles = sToggleValue.Split("|".ToCharArray)
-                            DataCell.Items.Clear()
-                            DataCell.Items.AddRange(sToggles)
+                            FilterDataCell.Items.Clear()
+                            FilterDataCell.Items.AddRange(sToggles)
                             ' iLASER_FILTER_TOGGLE is 1-based. A toggle value of 2 selects item 1
                             ' of the split list.
-                            If bUserSelectedOtherLanguage Then Row.Cells("LASER_FILTER_TOGGLE").Value = DataCell.Items.Item(curAutoFeature.iLASER_FILTER_TOGGLE - 1).ToString
+                            If bUserSelectedOtherLanguage Then Row.Cells("LASER_FILTER_TOGGLE").Value = FilterDataCell.Items.Item(curAutoFeature.iLASER_FILTER_TOGGLE - 1).ToString
                         End If
                         'LASER_PIXEL_TOGGLE
                         Dim PixelDataCell As DataGridViewComboBoxCell

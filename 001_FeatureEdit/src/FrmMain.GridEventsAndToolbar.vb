@@ -128,15 +128,15 @@ Partial Public Class FrmMain
                             ' makes every later reader see the dot form. Val reads the dot form on
                             ' every system and an emptied cell as 0.
                             Dim MyThickness As String = myDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString.Replace(",", ".")
-                            myDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = CStr(MyThickness)
+                            myDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = MyThickness
                             If Val(MyThickness) <= 10 And Val(MyThickness) >= -10 Then
                                 myDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).ErrorText = ""
                                 myDataGridView.Rows(e.RowIndex).ErrorText = ""
-                                myDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = CStr(MyThickness)
+                                myDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = MyThickness
                             Else
                                 myDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).ErrorText = "Please enter a valid Thickness value [-10,10]"
                                 myDataGridView.Rows(e.RowIndex).ErrorText = "Please enter a valid Thickness value [-10,10]"
-                                myDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = CStr(MyThickness)
+                                myDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = MyThickness
                             End If
                             ' An out-of-range thickness still marks the row as modified. Only the
                             ' error text tells it apart.
@@ -250,40 +250,40 @@ Partial Public Class FrmMain
                     smiUseThisSCAN_MODEForAllFeaturesOfThisType.Image = GetImageFromFeaturetype(nFeatureTypeID)
 
                     'READ CONTEXT MENUES
-                    Dim iColumnIndex As String = myDataGridView.Columns(e.ColumnIndex).HeaderCell.ToolTipText
+                    Dim sColumnToolTip As String = myDataGridView.Columns(e.ColumnIndex).HeaderCell.ToolTipText
                     With Me.smiUseThis_VALUE_ForAllFeaturesOfThisType
                         .Image = GetImageFromFeaturetype(nFeatureTypeID)
                         ' Check-box cells give "True" or "False", which are worded as check or
                         ' uncheck instead of quoting the value.
                         Select Case sCellValue
                             Case "True"
-                                .Text = res.Read_ResX(sSelectedLanguage, "smiCheck") & " '" & iColumnIndex & "' " & res.Read_ResX(sSelectedLanguage, "smiForAllFeaturesOfThatType")
+                                .Text = res.Read_ResX(sSelectedLanguage, "smiCheck") & " '" & sColumnToolTip & "' " & res.Read_ResX(sSelectedLanguage, "smiForAllFeaturesOfThatType")
                             Case "False"
-                                .Text = res.Read_ResX(sSelectedLanguage, "smiUncheck") & " '" & iColumnIndex & "' " & res.Read_ResX(sSelectedLanguage, "smiForAllFeaturesOfThatType")
+                                .Text = res.Read_ResX(sSelectedLanguage, "smiUncheck") & " '" & sColumnToolTip & "' " & res.Read_ResX(sSelectedLanguage, "smiForAllFeaturesOfThatType")
                             Case Else
-                                .Text = res.Read_ResX(sSelectedLanguage, "smiUse") & " " & iColumnIndex & " '" & sCellValue & "' " & res.Read_ResX(sSelectedLanguage, "smiToAllFeaturesOfThatType")
+                                .Text = res.Read_ResX(sSelectedLanguage, "smiUse") & " " & sColumnToolTip & " '" & sCellValue & "' " & res.Read_ResX(sSelectedLanguage, "smiToAllFeaturesOfThatType")
                         End Select
                     End With
 
                     With Me.smiUseThis_VALUE_ForAllFeatures
                         Select Case sCellValue
                             Case "True"
-                                .Text = res.Read_ResX(sSelectedLanguage, "smiCheck") & " '" & iColumnIndex & "' " & res.Read_ResX(sSelectedLanguage, "smiForAllFeatures")
+                                .Text = res.Read_ResX(sSelectedLanguage, "smiCheck") & " '" & sColumnToolTip & "' " & res.Read_ResX(sSelectedLanguage, "smiForAllFeatures")
                             Case "False"
-                                .Text = res.Read_ResX(sSelectedLanguage, "smiUncheck") & " '" & iColumnIndex & "' " & res.Read_ResX(sSelectedLanguage, "smiForAllFeatures")
+                                .Text = res.Read_ResX(sSelectedLanguage, "smiUncheck") & " '" & sColumnToolTip & "' " & res.Read_ResX(sSelectedLanguage, "smiForAllFeatures")
                             Case Else
-                                .Text = res.Read_ResX(sSelectedLanguage, "smiUse") & " " & iColumnIndex & " '" & sCellValue & "' " & res.Read_ResX(sSelectedLanguage, "smiToAllFeatures")
+                                .Text = res.Read_ResX(sSelectedLanguage, "smiUse") & " " & sColumnToolTip & " '" & sCellValue & "' " & res.Read_ResX(sSelectedLanguage, "smiToAllFeatures")
                         End Select
                     End With
 
                     With Me.smiUseThis_VALUE_ForAllMarkedFeatures
                         Select Case sCellValue
                             Case "True"
-                                .Text = res.Read_ResX(sSelectedLanguage, "smiCheck") & " '" & iColumnIndex & "' " & res.Read_ResX(sSelectedLanguage, "smiForAllMarkedFeatures")
+                                .Text = res.Read_ResX(sSelectedLanguage, "smiCheck") & " '" & sColumnToolTip & "' " & res.Read_ResX(sSelectedLanguage, "smiForAllMarkedFeatures")
                             Case "False"
-                                .Text = res.Read_ResX(sSelectedLanguage, "smiUncheck") & " '" & iColumnIndex & "' " & res.Read_ResX(sSelectedLanguage, "smiForAllMarkedFeatures")
+                                .Text = res.Read_ResX(sSelectedLanguage, "smiUncheck") & " '" & sColumnToolTip & "' " & res.Read_ResX(sSelectedLanguage, "smiForAllMarkedFeatures")
                             Case Else
-                                .Text = res.Read_ResX(sSelectedLanguage, "smiUse") & " " & iColumnIndex & " '" & sCellValue & "' " & res.Read_ResX(sSelectedLanguage, "smiToAllMarkedFeatures")
+                                .Text = res.Read_ResX(sSelectedLanguage, "smiUse") & " " & sColumnToolTip & " '" & sCellValue & "' " & res.Read_ResX(sSelectedLanguage, "smiToAllMarkedFeatures")
                         End Select
                     End With
 
@@ -322,15 +322,15 @@ Partial Public Class FrmMain
             If Not FeatureTypeTab.TabPages.Count = 0 Then
                 ' The tab count can change after reloading, so the old index is reused only if it
                 ' is still in range.
-                Dim Tabindex As Integer = FeatureTypeTab.SelectedIndex
+                Dim iSelectedTabIndex As Integer = FeatureTypeTab.SelectedIndex
                 ' Under Mono, clearing the pages moves the focus of a grid in edit mode onto the
                 ' emptied tab control, which then throws; so the tab control takes it first.
                 FeatureTypeTab.Focus()
                 FeatureTypeTab.TabPages.Clear()
                 ReadTheCommandsFromTheActivePartProgramm()
                 FillTheDimensionsDataGridViewWithPCDDimensions()
-                If Tabindex >= 0 AndAlso Tabindex < FeatureTypeTab.TabPages.Count Then
-                    FeatureTypeTab.SelectedIndex = Tabindex
+                If iSelectedTabIndex >= 0 AndAlso iSelectedTabIndex < FeatureTypeTab.TabPages.Count Then
+                    FeatureTypeTab.SelectedIndex = iSelectedTabIndex
                 End If
             End If
         Catch ex As Exception
@@ -353,14 +353,14 @@ Partial Public Class FrmMain
     End Sub
     Private Sub ToolStripButtonVisible_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonVisible.CheckedChanged
         Try
-            Dim sSelectedLangugage As String = My.Settings.sSelectedLanguage
+            Dim sSelectedLanguage As String = My.Settings.sSelectedLanguage
             If ToolStripButtonVisible.Checked Then
                 ToolStripButtonVisible.Image = My.Resources.visible
-                ToolStripButtonVisible.ToolTipText = res.Read_ResX(sSelectedLangugage, "ToolStripButtonVisible.ToolTipText_ClickToMakeInvisible")
+                ToolStripButtonVisible.ToolTipText = res.Read_ResX(sSelectedLanguage, "ToolStripButtonVisible.ToolTipText_ClickToMakeInvisible")
                 My.Settings.bVisibleImport = True
             Else
                 ToolStripButtonVisible.Image = My.Resources.invisible
-                ToolStripButtonVisible.ToolTipText = res.Read_ResX(sSelectedLangugage, "ToolStripButtonVisible.ToolTipText_ClickToMakeVisible")
+                ToolStripButtonVisible.ToolTipText = res.Read_ResX(sSelectedLanguage, "ToolStripButtonVisible.ToolTipText_ClickToMakeVisible")
                 My.Settings.bVisibleImport = False
             End If
             ' The visible-import choice is saved at once, so it survives a restart without a
@@ -374,15 +374,15 @@ Partial Public Class FrmMain
     End Sub
     Private Sub ToolStripButtonDockToPCDEditWindow_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonDockToPCDEditWindow.CheckedChanged
         Try
-            Dim sSelectedLangugage As String = My.Settings.sSelectedLanguage
+            Dim sSelectedLanguage As String = My.Settings.sSelectedLanguage
             If (ToolStripButtonDockToPCDEditWindow.Checked = True) Then
                 ToolStripButtonDockToPCDEditWindow.Image = My.Resources.Frm_linkEW
-                ToolStripButtonDockToPCDEditWindow.ToolTipText = res.Read_ResX(sSelectedLangugage, "ToolStripButtonDockToPCDEditWindow.ToolTipText_ClickToUndock")
+                ToolStripButtonDockToPCDEditWindow.ToolTipText = res.Read_ResX(sSelectedLanguage, "ToolStripButtonDockToPCDEditWindow.ToolTipText_ClickToUndock")
                 ' Timer1 runs only while docking is on, and unchecking the button stops it.
                 Timer1.Start()
             Else
                 ToolStripButtonDockToPCDEditWindow.Image = My.Resources.Frm_goEW
-                ToolStripButtonDockToPCDEditWindow.ToolTipText = res.Read_ResX(sSelectedLangugage, "ToolStripButtonDockToPCDEditWindow.ToolTipText_ClickToDock")
+                ToolStripButtonDockToPCDEditWindow.ToolTipText = res.Read_ResX(sSelectedLanguage, "ToolStripButtonDockToPCDEditWindow.ToolTipText_ClickToDock")
                 Timer1.Stop()
 
             End If
@@ -398,29 +398,27 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub CircleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CircleToolStripMenuItem.Click
         Try
-            Dim TabletDetected As Boolean = False
-            Dim FeatCmd As FeatCmd
+            Dim bAutoElementDialogFound As Boolean = False
             For Each row As DataGridViewRow In dgvContactFeatures.SelectedRows
                 Dim sFeatureName As String = dgvContactFeatures.Rows(row.Index).Cells("FeatureName").Value.ToString
 
                 cmd = cmds.Item(sFeatureName)
                 cmd.Type = OBTYPE.AUTO_CIRCLE
-                FeatCmd = cmd.FeatureCommand
                 ' Toggle 1 receives the same type value that was just set on the command.
                 cmd.SetToggleString(1, CType(303, ENUM_FIELD_TYPES), OBTYPE.AUTO_CIRCLE)
                 Try
                     ' AppActivate throws when no window titled "Auto Element" exists. The empty
-                    ' Catch then leaves TabletDetected as it was. When the window is found, Alt+F4
+                    ' Catch then leaves bAutoElementDialogFound as it was. When the window is found, Alt+F4
                     ' is sent to it and the wait flag blocks until the keys are processed.
                     AppActivate("Auto Element")
-                    TabletDetected = True
+                    bAutoElementDialogFound = True
                     My.Computer.Keyboard.SendKeys("%{F4}", True)
                 Catch
                 End Try
 
-                ' TabletDetected is not reset for each row. Once a window has been found, Dialog
+                ' bAutoElementDialogFound is not reset for each row. Once a window has been found, Dialog
                 ' is also opened for every later selected row.
-                If TabletDetected = True Then
+                If bAutoElementDialogFound = True Then
                     cmd.Dialog()
                 End If
 

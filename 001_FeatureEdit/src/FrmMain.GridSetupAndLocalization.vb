@@ -460,7 +460,7 @@ Partial Public Class FrmMain
                 End If
             Next
             smiUseThisThicknessForAllMarkedFeatures.Text = res.Read_ResX(sLanguage, "smiUseThisThicknessForMarkedFeatures.Text")
-            smiSearchForKKield.Text = res.Read_ResX(sLanguage, "smiSearchFor.Text")
+            smiSearchForKField.Text = res.Read_ResX(sLanguage, "smiSearchFor.Text")
             smiCustomizeCurrentViewOnKField.Text = res.Read_ResX(sLanguage, "smiCustomizeCurrentView.Text")
             smiCustomizeCurrentViewTabPage.Text = res.Read_ResX(sLanguage, "smiCustomizeCurrentView.Text")
             smiCustomizeKFields.Text = res.Read_ResX(sLanguage, "smiCustomizeKField.Text")

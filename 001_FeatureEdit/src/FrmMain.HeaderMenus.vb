@@ -6,7 +6,7 @@ Partial Public Class FrmMain
     ''' Searches the dimension column whose header was right-clicked: mouseLocation still holds
     ''' that header cell while the header menu is open.
     ''' </summary>
-    Private Sub smiSearchFor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles smiSearchFor.Click, smiSearchForKKield.Click
+    Private Sub smiSearchFor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles smiSearchFor.Click, smiSearchForKField.Click
         Try
             Dim f As New DialogElementSuchen(dgvDimensions.Columns(mouseLocation.ColumnIndex))
             f.Show()

@@ -166,7 +166,6 @@ Partial Public Class FrmMain
         Dim iDimensionCount As Integer
         Dim iAutoLaserFeaturesCount As Integer
         Dim iCommandType As OBTYPE
-        Dim idx3 As Integer
 
         Dim sCurrentLanguageSymbol As String
 
@@ -187,8 +186,7 @@ Partial Public Class FrmMain
             sCurrentLanguageSymbol = My.Settings.sSelectedLanguage
 
             'clear the old parameters of the old part program if any been loaded before
-            If i_sCOP Is Nothing Then
-            Else
+            If i_sCOP IsNot Nothing Then
                 ReDim Preserve i_sCOP(0)
             End If
 
@@ -249,11 +247,11 @@ Partial Public Class FrmMain
 
                 If cmd.IsTraceField = True Then
                     Dim sFullName As String = cmd.GetText(ENUM_FIELD_TYPES.TRACE_NAME, 0)
-                    Dim sText0 As String = cmd.GetText(ENUM_FIELD_TYPES.TRACE_VALUE, 0)
+                    Dim sTraceValue As String = cmd.GetText(ENUM_FIELD_TYPES.TRACE_VALUE, 0)
 
-                    Dim tmp() As String
-                    Dim tmp2() As String
-                    Dim tmp4() As String
+                    Dim arrKField2005() As String
+                    Dim arrKField2006() As String
+                    Dim arrKField2434() As String
 
                     ' Only trace fields named exactly K2005/0, K2006/0 and K2434/0 are checked.
                     ' Each value is a comma-separated list and every item is trimmed before
@@ -262,12 +260,12 @@ Partial Public Class FrmMain
                     ' matches no case and also stops it.
                     Select Case sFullName
                         Case "K2005/0"
-                            myKFields.sDefaultKField2005 = sText0.Trim(" "c)
+                            myKFields.sDefaultKField2005 = sTraceValue.Trim(" "c)
                             ' The part before the slash, e.g. "K2005" from "K2005/0", names the
                             ' field in the error message.
                             Dim sFullKField As String = sFullName.Split("/"c)(0)
-                            tmp = myKFields.sDefaultKField2005.Split(","c)
-                            For Each sKFieldValue As String In tmp
+                            arrKField2005 = myKFields.sDefaultKField2005.Split(","c)
+                            For Each sKFieldValue As String In arrKField2005
                                 Select Case sKFieldValue.Trim(" "c)
                                     ' K2005 accepts the items 0 to 4; any other item ends the
                                     ' application.
@@ -291,10 +289,10 @@ Partial Public Class FrmMain
                                 End Select
                             Next
                         Case "K2006/0"
-                            myKFields.sDefaultKField2006 = sText0.Trim(" "c)
+                            myKFields.sDefaultKField2006 = sTraceValue.Trim(" "c)
                             Dim sFullKField As String = sFullName.Split("/"c)(0)
-                            tmp2 = myKFields.sDefaultKField2006.Split(","c)
-                            For Each sKFieldValue As String In tmp2
+                            arrKField2006 = myKFields.sDefaultKField2006.Split(","c)
+                            For Each sKFieldValue As String In arrKField2006
                                 Select Case sKFieldValue.Trim(" "c)
                                     ' K2006 accepts only the items 0 and 1.
                                     Case "0"
@@ -310,10 +308,10 @@ Partial Public Class FrmMain
                                 End Select
                             Next
                         Case "K2434/0"
-                            myKFields.sDefaultKField2434 = sText0.Trim(" "c)
+                            myKFields.sDefaultKField2434 = sTraceValue.Trim(" "c)
                             Dim sFullKField As String = sFullName.Split("/"c)(0)
-                            tmp4 = myKFields.sDefaultKField2434.Split(","c)
-                            For Each sKFieldValue As String In tmp4
+                            arrKField2434 = myKFields.sDefaultKField2434.Split(","c)
+                            For Each sKFieldValue As String In arrKField2434
                                 Select Case sKFieldValue.Trim(" "c)
                                     ' K2434 accepts only the items 0 and 1.
                                     Case "0"
@@ -347,8 +345,7 @@ Partial Public Class FrmMain
                 ' below move.
                 If cmd.Type = OBTYPE.ALIGNMENT Then
                     'append the shared origin of the PP to the COP arrays
-                    If i_sCOP Is Nothing Then
-                    Else
+                    If i_sCOP IsNot Nothing Then
                         ReDim Preserve i_sCOP(i_sCOP.Length)
                     End If
                     ReDim Preserve i_iCOP(i_sCOP.Length - 1)
@@ -378,13 +375,13 @@ Partial Public Class FrmMain
                 End If
 
                 If bIsContactFeature = True Or bIsLaserFeature = True Then
-                    Dim objectDataGrid As DataGridView = Nothing
+                    Dim curDGV As DataGridView = Nothing
                     If bIsContactFeature = True Then
                         iAutoContactFeaturesCount += 1
-                        objectDataGrid = Me.dgvContactFeatures
+                        curDGV = Me.dgvContactFeatures
                     ElseIf bIsLaserFeature = True Then
                         iAutoLaserFeaturesCount += 1
-                        objectDataGrid = Me.dgvLaserFeatures
+                        curDGV = Me.dgvLaserFeatures
                     End If
 
                     'Create new instance of an automatic Feature
@@ -420,8 +417,7 @@ Partial Public Class FrmMain
                         pcd.StatusBar = sText & " - reading auto feature " & newFeature.PCDCmd.ID
                     End If
 
-                    idx3 = iAutoContactFeaturesCount + iAutoLaserFeaturesCount
-                    newFeature.FeatureIndexInPp = idx3
+                    newFeature.FeatureIndexInPp = iAutoContactFeaturesCount + iAutoLaserFeaturesCount
 
 
                     newFeature.IsModifiedFeature = False
@@ -430,8 +426,8 @@ Partial Public Class FrmMain
 
 
                     'add all auto features to the datagridview 
-                    objectDataGrid.Rows.Add(New DataGridViewRow)
-                    UpdateDataGridRow(newFeature, objectDataGrid, objectDataGrid.RowCount - 1)
+                    curDGV.Rows.Add(New DataGridViewRow)
+                    UpdateDataGridRow(newFeature, curDGV, curDGV.RowCount - 1)
 
                 End If
 
@@ -472,8 +468,8 @@ Partial Public Class FrmMain
 
             ' Flattens the axes of every dimension into one collection, which is cleared at the
             ' start of each read.
-            For Each p As oOnePPDimension In MyPPDimensions.PPDimensions
-                For Each axis As oDimensionAxis In p.Axis
+            For Each curPPDimension As oOnePPDimension In MyPPDimensions.PPDimensions
+                For Each axis As oDimensionAxis In curPPDimension.Axis
                     myDimensionAxis.Add(axis)
 
                 Next

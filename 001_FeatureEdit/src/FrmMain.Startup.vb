@@ -194,7 +194,7 @@ Partial Public Class FrmMain
     Friend WithEvents smiSearchFor As New System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents smiCustomizeCurrentView As New System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents smiCustomizeCurrentViewTabPage As New System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents smiSearchForKKield As New System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents smiSearchForKField As New System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents smiCustomizeCurrentViewOnKField As New System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents smiCustomizeKFields As New System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents smiLoadCustomizeKFields As New System.Windows.Forms.ToolStripMenuItem
@@ -214,8 +214,8 @@ Partial Public Class FrmMain
     Friend WithEvents cmsDisplay_HitsCells As New System.Windows.Forms.ContextMenuStrip
     Friend WithEvents cmsShowDetailsCells As New System.Windows.Forms.ContextMenuStrip
     Friend WithEvents cmsSampleHitsCells As New System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents cmdSpacerCells As New System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents cmdIndent1Cells As New System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cmsSpacerCells As New System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cmsIndent1Cells As New System.Windows.Forms.ContextMenuStrip
     Friend WithEvents cmsNomsModeCells As New System.Windows.Forms.ContextMenuStrip
     Friend WithEvents cmsCOPNameCells As New System.Windows.Forms.ContextMenuStrip
     Friend WithEvents cmsToggleToLaserCells As New System.Windows.Forms.ContextMenuStrip
@@ -223,7 +223,7 @@ Partial Public Class FrmMain
     Friend WithEvents cmsLaserDepthCells As New System.Windows.Forms.ContextMenuStrip
     Friend WithEvents cmsGeneric As New System.Windows.Forms.ContextMenuStrip
     Friend WithEvents cmsChangeColor As New System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents cmsDimensonNameCells As New System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cmsDimensionNameCells As New System.Windows.Forms.ContextMenuStrip
     Friend WithEvents cmsUppTolCells As New System.Windows.Forms.ContextMenuStrip
     Friend WithEvents cmsLowTolCells As New System.Windows.Forms.ContextMenuStrip
     Friend WithEvents cmsKFieldCells As New System.Windows.Forms.ContextMenuStrip
@@ -448,7 +448,6 @@ Partial Public Class FrmMain
 
     Public Sub InitializeTheToolStripButtons()
         Try
-            Dim sLanguage As String = My.Settings.sSelectedLanguage
             If My.Settings.bVisibleImport Then
                 ToolStripButtonVisible.Checked = True
                 ToolStripButtonVisible.Image = My.Resources.visible

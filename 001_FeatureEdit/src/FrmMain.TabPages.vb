@@ -7,7 +7,7 @@ Partial Public Class FrmMain
     '===========================
 
 
-#Region "      I.   DataGridView Related Functions"
+#Region " DataGridView Related Functions "
 
     Sub AddNewTabPageForLaserFeatures()
         Try

@@ -33,9 +33,9 @@ Partial Public Class FrmMain
             If SelectedDimension.TotalNumberOfAxisInTheDimensionCmd > 1 Then
                 For Each row As DataGridViewRow In dgvDimensions.Rows
                     If row.Cells("DimensionName").Value.ToString = strDimensionName Then
-                        Dim iTemDimensionNumber As Integer = CInt(row.Cells("DimensionNumberInPP").Value)
+                        Dim iRowDimensionNumber As Integer = CInt(row.Cells("DimensionNumberInPP").Value)
                         Dim iAxisIndexInTheDimension As Integer
-                        Dim SelectedAxisInTheDimension As oDimensionAxis = myDimensionAxis.Item(iTemDimensionNumber - 1)
+                        Dim SelectedAxisInTheDimension As oDimensionAxis = myDimensionAxis.Item(iRowDimensionNumber - 1)
                         iAxisIndexInTheDimension = SelectedAxisInTheDimension.IndexInDimension
                         sKField2005ValuesIndexes(iAxisIndexInTheDimension) = mySupportedKFelder.Item("K2005").FindKFeldValueIndexByDisplayname(row.Cells("KField2005").FormattedValue.ToString)
                         sKField2006ValuesIndexes(iAxisIndexInTheDimension) = mySupportedKFelder.Item("K2006").FindKFeldValueIndexByDisplayname(row.Cells("KField2006").FormattedValue.ToString)
@@ -65,7 +65,6 @@ Partial Public Class FrmMain
                     ' The arm setting is read from whatever command cmd held before it is
                     ' reassigned below, so the new trace command inherits that command's arm.
                     ' Reading it after the lookup would copy the dimension's arm instead.
-                    Dim MasterArmStatus As Boolean = cmd.MasterArm
                     Dim SlaveArmStatus As Boolean = cmd.SlaveArm
                     cmd = cmds.FindByUniqueID(SelectedDimension.UIDStartDimensionCmd.Hi, SelectedDimension.UIDStartDimensionCmd.Lo)
                     ' This steps back from the dimension's start command so that inserting after
@@ -112,7 +111,6 @@ Partial Public Class FrmMain
                 ' there is a KField2006 default value for PP, it means - KField2006 is mandatory
                 If SelectedDimension.IsKField2006TraceCommandInThePPBeforeTheDimension = False Then
                     ' As with K2005, the arm is captured before cmd is reassigned.
-                    Dim MasterArmStatus As Boolean = cmd.MasterArm
                     Dim SlaveArmStatus As Boolean = cmd.SlaveArm
                     ' The K2006 command is inserted in front of the dimension's start command,
                     ' after any K2005 command added above.
@@ -152,7 +150,6 @@ Partial Public Class FrmMain
                 ' there is a KField2434 default value for PP, it means - KField2434 is mandatory
                 If SelectedDimension.IsKField2434TraceCommandInThePPBeforeTheDimension = False Then
                     ' As with K2005, the arm is captured before cmd is reassigned.
-                    Dim MasterArmStatus As Boolean = cmd.MasterArm
                     Dim SlaveArmStatus As Boolean = cmd.SlaveArm
                     ' The K2434 command is inserted in front of the dimension's start command,
                     ' after the K2005 and K2006 commands.

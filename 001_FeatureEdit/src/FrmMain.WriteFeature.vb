@@ -14,10 +14,10 @@ Partial Public Class FrmMain
         ' Writes the editable cells of one grid row into its part-program command. Any exception
         ' stops the remaining writes and is reported in the Catch, so fields already written stay
         ' written while later ones are skipped.
-        Dim slngCurrLanguage As String = My.MySettings.Default.sSelectedLanguage
+        Dim sLanguage As String = My.Settings.sSelectedLanguage
 
         Dim curFeat As FeatCmd
-        Dim dWriteableLoopIndex As Integer
+        Dim iHiUID As Integer
         Dim iLoUID As Integer
         Dim dRetrievedThickness As Double
 
@@ -32,9 +32,9 @@ Partial Public Class FrmMain
 
             ' HiUID and LoUID together locate the command. The shared cmd field is set here and
             ' used by every later write and by ReDraw.
-            dWriteableLoopIndex = CInt(curDGV.Rows(iRowIndex).Cells("HiUID").Value)
+            iHiUID = CInt(curDGV.Rows(iRowIndex).Cells("HiUID").Value)
             iLoUID = CInt(curDGV.Rows(iRowIndex).Cells("LoUID").Value)
-            cmd = cmds.FindByUniqueID(dWriteableLoopIndex, iLoUID)
+            cmd = cmds.FindByUniqueID(iHiUID, iLoUID)
 
             curFeat = cmd.FeatureCommand()
 
@@ -56,11 +56,11 @@ Partial Public Class FrmMain
                 ' The cell holds the translated label for the selected language, so it is compared
                 ' against the same resource text. A label matching none of them leaves the toggle
                 ' unchanged.
-                If ThickType = res.Read_ResX(slngCurrLanguage, "dgvPPFeaturesColumn.Thickness.Theo") Then
+                If ThickType = res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.Thickness.Theo") Then
                     cmd.SetToggleString(1, CType(41, ENUM_FIELD_TYPES), 0)   'Theo
-                ElseIf ThickType = res.Read_ResX(slngCurrLanguage, "dgvPPFeaturesColumn.Thickness.Actl") Then
+                ElseIf ThickType = res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.Thickness.Actl") Then
                     cmd.SetToggleString(2, CType(41, ENUM_FIELD_TYPES), 0)   'Actl
-                ElseIf ThickType = res.Read_ResX(slngCurrLanguage, "dgvPPFeaturesColumn.Thickness.None") Then
+                ElseIf ThickType = res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.Thickness.None") Then
                     cmd.SetToggleString(3, CType(41, ENUM_FIELD_TYPES), 0)   'None
                 End If
             End If
@@ -113,15 +113,15 @@ Partial Public Class FrmMain
                         Dim NomsMode As String = curDGV.Rows(iRowIndex).Cells("FIND_NOMS_TYPE").Value.ToString()
                         ' Labels are translated per language, as with thickness. A label matching
                         ' none leaves the mode unchanged.
-                        If NomsMode = res.Read_ResX(slngCurrLanguage, "dgvPPFeaturesColumn.NomsMode.FindNoms") Then
+                        If NomsMode = res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.NomsMode.FindNoms") Then
                             cmd.SetToggleString(1, CType(233, ENUM_FIELD_TYPES), 0)    'Find Noms
-                        ElseIf NomsMode = res.Read_ResX(slngCurrLanguage, "dgvPPFeaturesColumn.NomsMode.Master") Then
+                        ElseIf NomsMode = res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.NomsMode.Master") Then
                             cmd.SetToggleString(2, CType(233, ENUM_FIELD_TYPES), 0)   'Master
-                        ElseIf NomsMode = res.Read_ResX(slngCurrLanguage, "dgvPPFeaturesColumn.NomsMode.Nominals") Then
+                        ElseIf NomsMode = res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.NomsMode.Nominals") Then
                             cmd.SetToggleString(3, CType(233, ENUM_FIELD_TYPES), 0)   'Nominals
-                        ElseIf NomsMode = res.Read_ResX(slngCurrLanguage, "dgvPPFeaturesColumn.NomsMode.Vector") Then
+                        ElseIf NomsMode = res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.NomsMode.Vector") Then
                             cmd.SetToggleString(4, CType(233, ENUM_FIELD_TYPES), 0)   'Vector
-                        ElseIf NomsMode = res.Read_ResX(slngCurrLanguage, "dgvPPFeaturesColumn.NomsMode.SetNomsAx") Then
+                        ElseIf NomsMode = res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.NomsMode.SetNomsAx") Then
                             cmd.SetToggleString(5, CType(233, ENUM_FIELD_TYPES), 0)   'SetNomsAx
                         End If
                     End If
@@ -129,13 +129,13 @@ Partial Public Class FrmMain
                     'Move Type
                     If curDGV.Rows(iRowIndex).Cells("MOVE_TYPE").ReadOnly = False Then
                         Dim MoveType As String = curDGV.Rows(iRowIndex).Cells("MOVE_TYPE").Value.ToString()
-                        If MoveType = res.Read_ResX(slngCurrLanguage, "dgvPPFeaturesColumn.Movetype.None") Then 'None
+                        If MoveType = res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.Movetype.None") Then 'None
                             cmd.SetToggleString(1, CType(45, ENUM_FIELD_TYPES), 0)    'None
-                        ElseIf MoveType = res.Read_ResX(slngCurrLanguage, "dgvPPFeaturesColumn.Movetype.Both") Then 'Both
+                        ElseIf MoveType = res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.Movetype.Both") Then 'Both
                             cmd.SetToggleString(2, CType(45, ENUM_FIELD_TYPES), 0)   'Both
-                        ElseIf MoveType = res.Read_ResX(slngCurrLanguage, "dgvPPFeaturesColumn.Movetype.Before") Then  'Before
+                        ElseIf MoveType = res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.Movetype.Before") Then  'Before
                             cmd.SetToggleString(3, CType(45, ENUM_FIELD_TYPES), 0)  'Before
-                        ElseIf MoveType = res.Read_ResX(slngCurrLanguage, "dgvPPFeaturesColumn.Movetype.After") Then   'After
+                        ElseIf MoveType = res.Read_ResX(sLanguage, "dgvPPFeaturesColumn.Movetype.After") Then   'After
                             cmd.SetToggleString(4, CType(45, ENUM_FIELD_TYPES), 0)  'After
                         End If
                     End If
@@ -144,7 +144,7 @@ Partial Public Class FrmMain
                     If curDGV.Rows(iRowIndex).Cells("UsePin").ReadOnly = False Then
                         Dim feat As FeatCmd = cmd.FeatureCommand()
                         Dim usePin As Boolean = CBool(curDGV.Rows(iRowIndex).Cells("UsePin").Value.ToString())
-                        feat.UsePin = CBool(curDGV.Rows(iRowIndex).Cells("UsePin").Value.ToString())
+                        feat.UsePin = usePin
                     End If
 
                     If curDGV.Rows(iRowIndex).Cells("PERM_HITS").ReadOnly = False Then
@@ -158,7 +158,7 @@ Partial Public Class FrmMain
 
                     If curDGV.Rows(iRowIndex).Cells("F_AUTOMOVE").ReadOnly = False Then
                         Dim s As String = curDGV.Rows(iRowIndex).Cells("F_AUTOMOVE").Value.ToString()
-                        cmd.PutText(curDGV.Rows(iRowIndex).Cells("F_AUTOMOVE").Value.ToString(), CType(79, ENUM_FIELD_TYPES), 0)
+                        cmd.PutText(s, CType(79, ENUM_FIELD_TYPES), 0)
                     End If
 
                 Case "dgvLaserFeatures"
@@ -235,11 +235,8 @@ Partial Public Class FrmMain
             If curDGV.Rows(iRowIndex).Cells("REDUCTION_FILTER").ReadOnly = False Then
                 If CBool(curDGV.Rows(iRowIndex).Cells("REDUCTION_FILTER").Value) Then
                     cmd.SetToggleString(2, CType(864, ENUM_FIELD_TYPES), 0)
-                    Dim s As String = cmd.GetText(CType(864, ENUM_FIELD_TYPES), 0)
                 Else
-                    If cmd.SetToggleString(1, CType(864, ENUM_FIELD_TYPES), 0) Then
-                        Dim s As String = cmd.GetText(CType(864, ENUM_FIELD_TYPES), 0)
-                    End If
+                    cmd.SetToggleString(1, CType(864, ENUM_FIELD_TYPES), 0)
                 End If
             End If
 

@@ -197,7 +197,7 @@ Public Class KFelderAnpassen
                         If Me.ListBox1.SelectedItem IsNot Nothing Then
                             Dim VarKFelder As OneSupportedKField = CType(Me.ListBox1.SelectedItem, OneSupportedKField)
 
-                            Dim locKFeldName As String = Nothing, locKFeldNameWindow As String = Nothing
+                            Dim locKFeldNameWindow As String = Nothing
                             Dim locKFeldNameDGV As String = Nothing
 
                             ' These must equal the column names in FrmMain.dgvDimensions.

@@ -46,9 +46,9 @@ Public Class SupportedKFields
         Get
 
             Dim retVal As OneSupportedKField = Nothing
-            For Each tempPrio As OneSupportedKField In Me
-                If tempPrio.KFeldname = sName Then
-                    retVal = tempPrio
+            For Each tempKField As OneSupportedKField In Me
+                If tempKField.KFeldname = sName Then
+                    retVal = tempKField
                     Exit For
                 End If
             Next
@@ -111,23 +111,22 @@ Public Class SupportedKFields
         Try
             Dim fiKFieldFile As New System.IO.FileInfo(Dateiname)
             If fiKFieldFile.Exists Then
-                Dim custKFields As New SupportedKFields
-                custKFields = XmlDeserialize(Dateiname)
+                Dim custKFields As SupportedKFields = XmlDeserialize(Dateiname)
                 If Not (custKFields Is Nothing) Then
                     For i As Integer = 0 To custKFields.Count - 1
-                        Dim myKFieldName As OneSupportedKField = custKFields.Item(i)
+                        Dim custKField As OneSupportedKField = custKFields.Item(i)
                         ' A file with more entries than the default list makes Item(i) throw here.
-                        If locKfelder.Item(i).KFeldname = myKFieldName.KFeldname Then
+                        If locKfelder.Item(i).KFeldname = custKField.KFeldname Then
                             For j As Integer = 0 To locKfelder.Item(i).KFeldItems.Count - 1
                                 ' Only a null item is skipped. A file entry with fewer items than
                                 ' its default throws. The catch reports the error and returns the
                                 ' list with the changes applied so far.
-                                If Not (myKFieldName.KFeldItems.Item(j) Is Nothing) Then
+                                If Not (custKField.KFeldItems.Item(j) Is Nothing) Then
                                     ' XmlSerializer does not write or read the read-only
                                     ' KFeldValue. Only the usage flag and display text can be
                                     ' customised; the codes always come from the defaults.
-                                    locKfelder.Item(i).KFeldItems.Item(j).IsKFeldValueUsed = myKFieldName.KFeldItems.Item(j).IsKFeldValueUsed
-                                    locKfelder.Item(i).KFeldItems.Item(j).KFeldDisplayValue = myKFieldName.KFeldItems.Item(j).KFeldDisplayValue
+                                    locKfelder.Item(i).KFeldItems.Item(j).IsKFeldValueUsed = custKField.KFeldItems.Item(j).IsKFeldValueUsed
+                                    locKfelder.Item(i).KFeldItems.Item(j).KFeldDisplayValue = custKField.KFeldItems.Item(j).KFeldDisplayValue
                                 End If
                             Next
                         End If

@@ -67,8 +67,6 @@ Public Class frmColorSelectDialog
         GetKnownColors = Nothing
         Try
             Dim kcc As Array = System.Enum.GetValues(GetType(KnownColor))
-            Dim kc((kcc.Length)) As KnownColor
-            Array.Copy(kcc, kc, kcc.Length)
 
             Dim ListKnownColors = New List(Of KnownColor)
 

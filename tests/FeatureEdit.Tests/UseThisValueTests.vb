@@ -145,7 +145,7 @@ Public Class UseThisValueTests
     Public Sub InTheDimensionGridTheRightButtonOpensOnlyTheMenuOfTheCellOrHeader()
         Dim dgv As DataGridView = form.dgvDimensions
         Dim kField As Object = dgv.Rows(1).Cells("KField2005").Value
-        For Each click As Tuple(Of String, Integer, ContextMenuStrip) In {Tuple.Create("DimensionName", 0, form.cmsDimensonNameCells), Tuple.Create("KField2005", -1, form.cmsKFieldHeaderCells), Tuple.Create("KField2005", 1, form.cmsKFieldCells)}
+        For Each click As Tuple(Of String, Integer, ContextMenuStrip) In {Tuple.Create("DimensionName", 0, form.cmsDimensionNameCells), Tuple.Create("KField2005", -1, form.cmsKFieldHeaderCells), Tuple.Create("KField2005", 1, form.cmsKFieldCells)}
             Dim menu As ContextMenuStrip = RightClick(dgv, click.Item1, click.Item2)
             Assert.AreSame(click.Item3, menu)
             Assert.IsTrue(menu.Visible, click.Item1)

@@ -62,7 +62,6 @@ Public Class StringRes
             ' element receives each DictionaryEntry in turn, and its Key and Value are both
             ' converted with ToString for the comparison and the result.
             Dim element As DictionaryEntry
-            Dim dict As IDictionaryEnumerator = reader.GetEnumerator
             ' The whole file is loaded and walked on every call, and the loop stops at the first
             ' key that matches. Looking up many texts in a row means parsing the file once for
             ' each text.
@@ -1045,7 +1044,6 @@ Public Class StringRes
                     reader.AddResource("smiCustomizeKField.Text", "Personalizar campos-K...")
                     reader.AddResource("smiLoadCustomizeKFields.Text", "Leer personalización campos-K...")
                     reader.AddResource("smiSaveCustomizeKFields.Text", "Escribir personalización campos-K...")
-                    reader.Close()
                     reader.Close()
             End Select
         Catch ex As Exception
