@@ -324,8 +324,8 @@ Public Class AnsichtAnpassen
                         ' same column and the button state is updated.
                         .SelectedIndex = newIndex
                         If .SelectedIndex > 0 Then
-                            Dim NextLowerIndex = DirectCast(.Items(.SelectedIndex - 1), DataGridViewColumn)
-                            Dim iTempIndex = FrmMain.dgvDimensions.Columns(NextLowerIndex.Name).DisplayIndex
+                            Dim ColumnAbove = DirectCast(.Items(.SelectedIndex - 1), DataGridViewColumn)
+                            Dim iTempIndex = FrmMain.dgvDimensions.Columns(ColumnAbove.Name).DisplayIndex
                             FrmMain.dgvDimensions.Columns(ItemToMove.Name).DisplayIndex = iTempIndex + 1
                         Else
                             FrmMain.dgvDimensions.Columns(ItemToMove.Name).DisplayIndex = 0
@@ -357,8 +357,8 @@ Public Class AnsichtAnpassen
                             ' The moved column takes over the DisplayIndex of the item now above
                             ' it, e.g. 5 stays 5 for the moved column. The grid shifts that
                             ' neighbour aside.
-                            Dim NextLowerIndex = DirectCast(.Items(.SelectedIndex - 1), DataGridViewColumn)
-                            Dim iTempIndex = FrmMain.dgvDimensions.Columns(NextLowerIndex.Name).DisplayIndex
+                            Dim ColumnAbove = DirectCast(.Items(.SelectedIndex - 1), DataGridViewColumn)
+                            Dim iTempIndex = FrmMain.dgvDimensions.Columns(ColumnAbove.Name).DisplayIndex
                             FrmMain.dgvDimensions.Columns(ItemToMove.Name).DisplayIndex = iTempIndex
                         Else
                             FrmMain.dgvDimensions.Columns(ItemToMove.Name).DisplayIndex = 0

@@ -45,16 +45,16 @@ Public Class DialogElementSuchen
             If curSelectedColumn IsNot Nothing Then
                 CurSearchCol = curSelectedColumn.Name
             End If
-            Dim tmpFirstVisibleRow As Boolean = False
+            Dim bFirstMatchScrolled As Boolean = False
             Dim iRow As Integer
             For iRow = 0 To CurActiveDgv.Rows.Count - 1
                 ' VB Like pattern, e.g. "E*" matches "Edge1", "P?" matches "P1".
                 If CurActiveDgv.Rows(iRow).Cells(CurSearchCol).Value.ToString() Like SearchPattern Then
                     CurActiveDgv.Rows(iRow).Selected = True
                     'Finde immer den ersten sichtbaren Eintrag
-                    If tmpFirstVisibleRow = False Then
+                    If bFirstMatchScrolled = False Then
                         CurActiveDgv.FirstDisplayedScrollingRowIndex = iRow
-                        tmpFirstVisibleRow = True
+                        bFirstMatchScrolled = True
                     End If
                 Else
                     ' Non-matching rows are deselected so the selection shows only this search.

@@ -66,7 +66,7 @@ Partial Public Class FrmMain
                 End If
 
                 ' Minus is negated for display, so a stored 0.05 shows as "-0.0500".
-                Dim cMasterMinus As Double = dimAxisItem.PCDDimensionCmd.Minus * -1
+                Dim dNegatedMinus As Double = dimAxisItem.PCDDimensionCmd.Minus * -1
 
                 Dim sFeatureID As String = Nothing
                 ' Location and true position axes show the feature ID taken from the start
@@ -79,7 +79,7 @@ Partial Public Class FrmMain
 
                 ' The arguments must follow the grid's column order. Nominal and tolerances are
                 ' formatted with four decimals.
-                dgvDimensions.Rows.Add(bitmapImage, CInt(dimAxisItem.PCDCmd.Type), dimAxisItem.Name, dimAxisItem.NumberInPP, bDimMeasurementOnOff, dimAxisItem.PCDDimensionCmd.AxisLetter, dimAxisItem.PCDDimensionCmd.NOMINAL.ToString("f4"), dimAxisItem.PCDDimensionCmd.Plus.ToString("f4"), cMasterMinus.ToString("f4"), cK2005, cK2006, cK2434, bDimMeasurementOnOff, sFeatureID)
+                dgvDimensions.Rows.Add(bitmapImage, CInt(dimAxisItem.PCDCmd.Type), dimAxisItem.Name, dimAxisItem.NumberInPP, bDimMeasurementOnOff, dimAxisItem.PCDDimensionCmd.AxisLetter, dimAxisItem.PCDDimensionCmd.NOMINAL.ToString("f4"), dimAxisItem.PCDDimensionCmd.Plus.ToString("f4"), dNegatedMinus.ToString("f4"), cK2005, cK2006, cK2434, bDimMeasurementOnOff, sFeatureID)
                 ' Under Mono, Rows.Add raises CellValueChanged for each value after WasModified,
                 ' which marks the row modified; a freshly read row counts as unchanged.
                 dgvDimensions.Rows(dgvDimensions.RowCount - 1).Cells("WasModified").Value = False
@@ -395,12 +395,12 @@ Partial Public Class FrmMain
 
             Dim Hi As Integer
             Dim Lo As Integer
-            Const KBEG As Integer = 3
+            Const KFIELD_COUNT As Integer = 3
             ' At most three commands before the start command are read, one for each of K2005,
             ' K2006 and K2434, and the walk stops at the first command that is not a trace field.
             ' The trace fields must therefore sit directly above the start command. If a name
             ' repeats, the one further back is read last and wins.
-            For i As Integer = 1 To KBEG
+            For i As Integer = 1 To KFIELD_COUNT
                 ' The shared cmd cursor moves backwards and is not moved forward again here.
                 cmd.Prev()
 

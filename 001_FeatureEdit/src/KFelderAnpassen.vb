@@ -175,10 +175,10 @@ Public Class KFelderAnpassen
 
     Private Sub DGV_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles DGV.CellValidating
         Try
-            Dim headerText As String = Me.DGV.Columns(e.ColumnIndex).Name
+            Dim columnName As String = Me.DGV.Columns(e.ColumnIndex).Name
 
             ' Confirm that the cell is in the IsKFeldValueUsed column
-            If headerText = "IsKFeldValueUsed" Then
+            If columnName = "IsKFeldValueUsed" Then
                 Dim newBoolean As Boolean
                 ' Reject the value if it is not a Boolean value.
                 If Not Boolean.TryParse(e.FormattedValue.ToString(), newBoolean) Then
@@ -195,13 +195,13 @@ Public Class KFelderAnpassen
                         "used by the active part program. You have to remove the K-Field value " & _
                         "in the part program to be able to turn it off."
                         If Me.ListBox1.SelectedItem IsNot Nothing Then
-                            Dim VarKFelder As OneSupportedKField = CType(Me.ListBox1.SelectedItem, OneSupportedKField)
+                            Dim SelectedKFeld As OneSupportedKField = CType(Me.ListBox1.SelectedItem, OneSupportedKField)
 
                             Dim locKFeldNameWindow As String = Nothing
                             Dim locKFeldNameDGV As String = Nothing
 
                             ' These must equal the column names in FrmMain.dgvDimensions.
-                            Select Case VarKFelder.KFeldname
+                            Select Case SelectedKFeld.KFeldname
                                 Case "K2005"
                                     locKFeldNameWindow = "KField2005"
                                 Case "K2006"
