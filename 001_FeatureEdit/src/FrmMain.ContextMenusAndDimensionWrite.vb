@@ -361,7 +361,6 @@ Partial Public Class FrmMain
 
     Private Sub WriteASingleDimensionToThePP(ByVal iRowIndex As Integer)
 
-
         Try
 
             ' Rows with neither flag set are left untouched in the program. Because Exit Sub

@@ -293,8 +293,9 @@ Partial Public Class FrmMain
                 .PTDENSITY_TOGGLE = locCmd.GetText(CType(872, ENUM_FIELD_TYPES), 0)
                 .HORIZONTAL_CLIPPING = locCmd.GetText(CType(899, ENUM_FIELD_TYPES), 0)
                 .VERTICAL_CLIPPING = locCmd.GetText(CType(900, ENUM_FIELD_TYPES), 0)
-                .IsRADIUS_TYPEFeature = GetSelectedToggle(locCmd, 171) > 0
-                .RADIUS_TYPE = GetSelectedToggle(locCmd, 171) = 2
+                Dim iRadiusType As Integer = GetSelectedToggle(locCmd, 171)
+                .IsRADIUS_TYPEFeature = iRadiusType > 0
+                .RADIUS_TYPE = iRadiusType = 2
                 .OUTER_SPACER = locCmd.GetText(CType(851, ENUM_FIELD_TYPES), 0)
                 .INNER_SPACER = locCmd.GetText(CType(850, ENUM_FIELD_TYPES), 0)
                 .BF_MATH_TYPE = locCmd.GetText(ENUM_FIELD_TYPES.BF_MATH_TYPE, 0)
