@@ -87,7 +87,7 @@ Partial Public Class FrmMain
             Next
             ' The view saved by AnsichtAnpassen lists the columns in ascending display order, so
             ' each column set keeps the slots set before it.
-            Dim dgvSettingsFile As New IO.FileInfo(settingsPath.Substring(0, 1) & (settingsPath.Substring(1) & "\" & My.Settings.sDGVDimensionSettings).Replace("\\", "\"))
+            Dim dgvSettingsFile As New IO.FileInfo(FileInTheSettingsFolder(My.Settings.sDGVDimensionSettings))
             If dgvSettingsFile.Exists Then
                 For Each savedColumn As oOneColumn In oDGVSettings.XmlDeserialize(dgvSettingsFile.FullName)
                     dgvDimensions.Columns(savedColumn.Name).DisplayIndex = savedColumn.DisplayIndex

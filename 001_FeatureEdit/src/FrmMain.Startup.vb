@@ -414,12 +414,7 @@ Partial Public Class FrmMain
             If settingsDir Is Nothing OrElse Not dirInfo.Exists Then
                 settingsPath = System.Windows.Forms.Application.StartupPath
             End If
-            customizationFileName = settingsPath & "\" & My.Settings.sKFieldCustomization
-            ' This collapses doubled separators, for example when InstallDir ends in a backslash:
-            ' "D:\Tools\" & "\" & "Cfg" becomes "D:\Tools\Cfg". It is a single pass, so three
-            ' backslashes in a row become two. The first character is kept, so a network path keeps
-            ' its leading "\\".
-            customizationFileName = customizationFileName.Substring(0, 1) & customizationFileName.Substring(1).Replace("\\", "\")
+            customizationFileName = FileInTheSettingsFolder(My.Settings.sKFieldCustomization)
             customizationFile = New FileInfo(customizationFileName)
             ' Without the customization file, the built-in list from GetSupportedKFields is used
             ' unchanged.
@@ -432,6 +427,17 @@ Partial Public Class FrmMain
             GenericExeptionMessage(ex, "InitializeAndCustomizeTheSupportedKFields")
         End Try
     End Sub
+
+    ''' <summary>
+    ''' The full name of a file in the settings folder. Doubled separators are collapsed, for
+    ''' example when InstallDir ends in a backslash: "D:\Tools\" &amp; "\" &amp; "Cfg" becomes
+    ''' "D:\Tools\Cfg". It is a single pass, so three backslashes in a row become two. The first
+    ''' character is kept, so a network path keeps its leading "\\".
+    ''' </summary>
+    Private Function FileInTheSettingsFolder(ByVal sFileName As String) As String
+        Dim sFullName As String = settingsPath & "\" & sFileName
+        Return sFullName.Substring(0, 1) & sFullName.Substring(1).Replace("\\", "\")
+    End Function
 
     Public Sub InitializeTheImageListFlags()
         Try
